@@ -342,12 +342,16 @@ Module mAllg
     ''' release call must come from the same thread.
     ''' </summary>
     Public Sub KeepAlive(Activate As Boolean)
+        ' Where Kernel32 has no such entry (Mono), the start goes on without it.
+        Try
         If Activate Then
             SetThreadExecutionState(EXECUTION_STATE.ES_SYSTEM_REQUIRED Or EXECUTION_STATE.ES_DISPLAY_REQUIRED Or EXECUTION_STATE.ES_CONTINUOUS)
         Else
 
             SetThreadExecutionState(EXECUTION_STATE.ES_CONTINUOUS)
         End If
+        Catch ex As EntryPointNotFoundException
+        End Try
 
     End Sub
 
