@@ -19,17 +19,14 @@ Public Class clsAsynctext
             strTextOuput = strTextOuput.Replace(vbCrLf, "")
             RaiseEvent NewText(strTextOuput)
 
-            If intStart > 0 Then
-                sb.Remove(0, intStart)
-            End If
-
             ' The closing "$" of one frame also opens the next, so consecutive frames share one
             ' delimiter.
             intStart = strText.IndexOf("$", intEnd)
             intEnd = strText.IndexOf("$", intStart + 1)
         End While
-        If intEnd > 0 Then
-            sb.Remove(0, intEnd)
+        ' The sent frames leave the buffer; the unfinished one stays for the next call.
+        If intStart > 0 Then
+            sb.Remove(0, intStart)
         End If
     End Sub
 
@@ -56,7 +53,7 @@ Public Class clsAsynctext
                     RaiseEvent NewText(strText.Substring(intStart, index - intStart))
                     ' A CRLF pair ends one line; skipping the LF keeps it from raising a second,
                     ' empty line.
-                    If index < strText.Length - 1 And strText(index + 1) = vbLf Then
+                    If index < strText.Length - 1 AndAlso strText(index + 1) = vbLf Then
                         index += 1
                     End If
                     intStart = index + 1

@@ -1,0 +1,22 @@
+#!/usr/bin/env bash
+# Installs what this machine lacks, builds C4Timekeeper and its tests, and runs all tests under Xvfb.
+set -euo pipefail
+cd "$(dirname "$0")"
+need=""
+for p in mono-complete xvfb xauth libgdiplus fonts-font-awesome fonts-material-design-icons-iconfont; do
+  dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
+  apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
+fi
+dotnet build tests/C4Timekeeper.Tests.vbproj -nologo -v q
+runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+export MONO_IOMAP=all
+cd tests/bin/Debug/net48
+set +e
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" C4Timekeeper.Tests.dll -noshadow -parallel none | tee /tmp/c4t-tests.log
+rc=${PIPESTATUS[0]}
+set -e
+awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) } }
+     END { printf "%d passed, %d failed\n", t - f - e, f + e }' /tmp/c4t-tests.log
+exit $rc
