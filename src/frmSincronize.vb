@@ -32,6 +32,7 @@ Public Class frmSincronize
   End Sub
 
   Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+    Starter.lngTimer = lngTimer
     DialogResult = Windows.Forms.DialogResult.OK
     Me.Close()
   End Sub
