@@ -1,0 +1,98 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' The settings screen frmPreferenceScreen and the clsPM* rows it is built from.
+''' </summary>
+Public Class PreferenceScreenTests
+    Shared Sub New()
+        If language Is Nothing Then myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        InitStarter()
+    End Sub
+
+    Private Shared Function AllControls(ctl As Control) As List(Of Control)
+        Dim lst As New List(Of Control)
+        For Each c As Control In ctl.Controls
+            lst.Add(c)
+            lst.AddRange(AllControls(c))
+        Next
+        Return lst
+    End Function
+
+    Private Shared Function Find(frm As Form, Text As String) As Control
+        Return AllControls(frm).Find(Function(c) c.Text = Text)
+    End Function
+
+    ''' <summary>
+    ''' Runs act once a form of type T is open (also inside another modal dialog).
+    ''' </summary>
+    Private Shared Sub WhenOpen(Of T As Form)(act As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 Dim frm = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                 If frm Is Nothing OrElse Not frm.Visible Then Exit Sub
+                                 tmr.Stop()
+                                 act(frm)
+                             End Sub
+        tmr.Start()
+    End Sub
+
+    Private Shared Sub ClickOn(ctl As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub OpensWithStoredValuesAndReturnsOK()
+        manager.SetString("lstPrecision", "1/1000")
+        manager.SetString("txtName", "Anna")
+        manager.SetString("lstClockSynchModus", language.Value("Manuell"))
+        Dim seen As New List(Of Boolean)
+        Dim frm As New frmPreferenceScreen
+        WhenOpen(Of frmPreferenceScreen)(Sub(f)
+                                             seen.Add(Find(f, "1/1000") IsNot Nothing)
+                                             seen.Add(Find(f, "Anna") IsNot Nothing)
+                                             seen.Add(Find(f, language.Value("prefTimeServer")).Enabled)
+                                             f.Close()
+                                         End Sub)
+        Assert.Equal(DialogResult.OK, frm.ShowDialog())
+        Assert.Equal({True, True, False}, seen)
+    End Sub
+
+    ''' <summary>
+    ''' Sensor rows follow rbtMeasurement, the time server follows lstClockSynchModus, and what the
+    ''' rows write is in pm.dat for the next start.
+    ''' </summary>
+    <Fact>
+    Public Sub RowsWriteValuesAndEnableDependents()
+        manager.SetString("rbtMeasurement", "Sensor")
+        manager.SetString("lstClockSynchModus", language.Value("Manuell"))
+        Dim seen As New List(Of Boolean)
+        Dim frm As New frmPreferenceScreen
+        WhenOpen(Of InputComboBox)(Sub(f)
+                                       f.SelectedIndex = 0
+                                       f.DialogResult = DialogResult.OK
+                                   End Sub)
+        WhenOpen(Of frmPreferenceScreen)(Sub(f)
+                                             Dim rbtn = AllControls(f).OfType(Of RadioButton)
+                                             Dim sensors As Control = Find(f, language.Value("prefSensorQuantity"))
+                                             seen.Add(sensors.Enabled)
+                                             rbtn.First(Function(r) r.Text = "GPS").PerformClick()
+                                             seen.Add(sensors.Enabled)
+                                             rbtn.First(Function(r) r.Text = "Sensor").PerformClick()
+                                             seen.Add(sensors.Enabled)
+                                             seen.Add(Find(f, language.Value("prefTimeServer")).Enabled)
+                                             ClickOn(Find(f, language.Value("prefClockSynchModus")))
+                                             seen.Add(Find(f, language.Value("prefTimeServer")).Enabled)
+                                             AllControls(f).OfType(Of TrackBar).First.Value = 2
+                                             f.Close()
+                                         End Sub)
+        frm.ShowDialog()
+        Assert.Equal({True, False, True, False, True}, seen)
+        Dim pm As New clsPreferenceManager(myUserAppDataPath, PathConfic)
+        Assert.Equal("Sensor", pm.GetString("rbtMeasurement"))
+        Assert.Equal(language.Value("Atomtime"), pm.GetString("lstClockSynchModus"))
+        Assert.Equal("2", pm.GetString("delaytime"))
+        pm.SetString("lstClockSynchModus", language.Value("Manuell"))
+        pm.SetString("delaytime", "0")
+    End Sub
+End Class
