@@ -265,8 +265,9 @@ Public Class frmShowSavedLaps
                         tmpCountID = tmpCountID + 1
                     End If
                 Next
+                ' The loop's own step adds the last one, so i lands on the row after the group.
                 If intCountID > 1 Then
-                    i = i + intCountID
+                    i = i + intCountID - 1
                 End If
             Next
         End If
@@ -450,7 +451,7 @@ Public Class frmShowSavedLaps
     End Sub
     ''' <summary>
     ''' A full Excel instance is started only to prove that it can be created, and it is released
-    ''' right away.
+    ''' right away when it is a COM object.
     ''' </summary>
     Public Function ExcelExists() As Boolean
         Dim ob As Object
@@ -460,7 +461,7 @@ Public Class frmShowSavedLaps
         Catch ex As Exception
             Return False
         End Try
-        Marshal.FinalReleaseComObject(ob)
+        If Marshal.IsComObject(ob) Then Marshal.FinalReleaseComObject(ob)
         Return True
     End Function
 End Class
