@@ -276,13 +276,13 @@ Public Class frmMain
         AddHandler pnl.lblDelete.Click, AddressOf lblDelete_Click
         AddHandler pnl.lblNumber.MouseDoubleClick, AddressOf pnlLine_MouseDoubleClick
         AddHandler pnl.lblStartTime.MouseDoubleClick, AddressOf pnlLine_MouseDoubleClick
-        pnl.Width = scrTable.Width - 25 * Scale
+        pnl.Width = scrTable.Width - 25 * mAllg.Scale
         pnl.color = Color.White
         pnl.Height = 50
         pnl.lblNumber.Text = Logline.Number
         pnl.lblStartTime.Text = getConvertTickTo_HHmmssms(Logline.StopTime, Precision)
         ' The font is sized to the widest time text in normal mode.
-        Call TextResizer(pnl.lblStartTime, "00:00:00.000", Scale)
+        Call TextResizer(pnl.lblStartTime, "00:00:00.000", mAllg.Scale)
         pnl.lblNumber.Font = pnl.lblStartTime.Font
 
         scrTable.Add(pnl, pnl.Height, Logline)
@@ -290,7 +290,7 @@ Public Class frmMain
 
     Private Function ItemStopmodusExtra(Logline As clsLogline) As layItemExtra
         Dim pnl As New layItemExtra
-        pnl.Width = scrTable.Width - 25 * Scale
+        pnl.Width = scrTable.Width - 25 * mAllg.Scale
         pnl.BackColor = Logline.color
         pnl.Tag = Logline
 
@@ -528,7 +528,7 @@ Public Class frmMain
         Dim WebB As New WebBrowser
         WebB.DocumentText = My.Resources.impressum
         Dim Impressum As New CustomDialog("Impressum", WebB, "Ok", "", "")
-        Impressum.Size = New Size(600 * Scale, 500 * Scale)
+        Impressum.Size = New Size(600 * mAllg.Scale, 500 * mAllg.Scale)
         Impressum.ShowDialog()
 
     End Sub
@@ -547,7 +547,7 @@ Public Class frmMain
         Dim WebB As New WebBrowser
         WebB.DocumentText = strFilecontent
         Dim Hilfe As New CustomDialog(language.Value("strHelp"), WebB, "Ok", "", "")
-        Hilfe.Size = New Size(700 * Scale, 700 * Scale)
+        Hilfe.Size = New Size(700 * mAllg.Scale, 700 * mAllg.Scale)
         Hilfe.ShowDialog()
     End Sub
 
@@ -989,7 +989,7 @@ Public Class frmMain
             mymsg.TextAlign = ContentAlignment.MiddleCenter
             mymsg.AutoSize = False
             InfoMsgbox = New CustomDialog(language.Value("strTimeSynchronization"), mymsg, "OK", "", "")
-            InfoMsgbox.Size = New Size(400 * Scale, 250 * Scale)
+            InfoMsgbox.Size = New Size(400 * mAllg.Scale, 250 * mAllg.Scale)
             InfoMsgbox.StartPosition = FormStartPosition.Manual
             ' The notice is centred over the main form rather than the screen.
             InfoMsgbox.Location = New Point(Me.Left + (Me.Width - InfoMsgbox.Width) / 2, Me.Top + (Me.Height - InfoMsgbox.Height) / 2)
@@ -1168,7 +1168,7 @@ Public Class frmMain
         CEmail.rbtBillingId1.Checked = True
 
         Dim frm As New CustomDialog(language.Value("strInAppBilling"), CEmail, language.Value("EMailSend"), language.Value("strCancel"), "")
-        frm.Size = New Size(650 * Scale, 550 * Scale)
+        frm.Size = New Size(650 * mAllg.Scale, 550 * mAllg.Scale)
         Dim result As DialogResult = frm.ShowDialog()
         ' Only a Yes result opens the order mail.
         If result = Windows.Forms.DialogResult.Yes Then
@@ -1191,9 +1191,9 @@ Public Class frmMain
         Dim EMailCheck As New clsInputDefault
         EMailCheck.lblInfo.Text = language.Value("strCheckEmailAddress")
         EMailCheck.txtInput.Text = ""
-        EMailCheck.txtInput.Font = New Font(EMailCheck.txtInput.Font.FontFamily, EMailCheck.txtInput.Font.Size * Scale)
+        EMailCheck.txtInput.Font = New Font(EMailCheck.txtInput.Font.FontFamily, EMailCheck.txtInput.Font.Size * mAllg.Scale)
         Dim frm As New CustomDialog(language.Value("strLicenseCheck"), EMailCheck, "OK", language.Value("strCancel"), "")
-        frm.Size = New Size(300 * Scale, 220 * Scale)
+        frm.Size = New Size(300 * mAllg.Scale, 220 * mAllg.Scale)
         Dim result As DialogResult = frm.ShowDialog()
         If result = Windows.Forms.DialogResult.Yes Then
             Dim valUid As String = Lizenz.GetKey("user_uid")
