@@ -63,7 +63,7 @@ Public Class clsAtomtime
                     CallByName(frmMain, "InfoMsgboxClose", CallType.Method)
                     scheduledTimer.Enabled = False
                 End If
-                If quality < 5 Then SendTimeDiff(snpt.GetTime())
+                If quality < 5 Then SendTimeDiff(snpt.GetTime(NTPServer))
             End If
         End If
     End Sub
