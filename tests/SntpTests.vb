@@ -6,7 +6,7 @@ Public Class SntpTests
     <Fact>
     Public Sub OffsetIsLocalMinusServerAndZeroWithoutAnswer()
         Using server As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, 123))
-            Dim responder = Threading.Tasks.Task.Run(
+            Dim responder As New Threading.Thread(
                 Sub()
                     Dim client As Net.IPEndPoint = Nothing
                     Dim request() As Byte = server.Receive(client)
@@ -21,8 +21,9 @@ Public Class SntpTests
                     stamp.CopyTo(reply, 40)
                     server.Send(reply, 48, client)
                 End Sub)
+            responder.Start()
             Assert.InRange(New clsSNTP().GetTime("127.0.0.1"), 2400L, 2600L)
-            responder.Wait()
+            responder.Join()
         End Using
         Assert.Equal(0L, New clsSNTP().GetTime("127.0.0.1"))
     End Sub
