@@ -66,7 +66,8 @@ Public Class clsGps
                     ' Lets the message loop run during the wait, so the toast and the window keep
                     ' updating.
                     Application.DoEvents()
-                    If SerPort.ReadExisting.StartsWith("$G") Then
+                    ' Mono's ReadExisting waits for data when none is buffered, so BytesToRead is asked first.
+                    If SerPort.BytesToRead > 0 AndAlso SerPort.ReadExisting.StartsWith("$G") Then
                         FindComPort = SerPort
                         If Not IsConnected Then
                             DisconnectTicks = 0
