@@ -16,9 +16,12 @@ Module CustomFont
     ''' <returns>Font - Schriftart - FontAwesome</returns>
     Public ReadOnly Property CreateFontAwesome(Size As Single) As Font
         Get
-            ' Families(0) assumes the resource holds one family.
+            ' Families(0) assumes the resource holds one family. The font is made from the family's
+            ' name: under libgdiplus a font of a private collection throws FontFamilyNotFound on
+            ' Height, which every auto-sized label with empty text asks for; the same font installed
+            ' system-wide answers it.
             If font_FontAwesome Is Nothing Then LoadFontAwesome()
-            Return New Font(font_FontAwesome.Families(0), Size, FontStyle.Regular)
+            Return New Font(font_FontAwesome.Families(0).Name, Size, FontStyle.Regular)
         End Get
     End Property
     ''' <summary>
@@ -29,7 +32,7 @@ Module CustomFont
     Public ReadOnly Property CreateMaterialIcons(Size As Single) As Font
         Get
             If font_MaterialIcons Is Nothing Then LoadMaterialIcons()
-            Return New Font(font_MaterialIcons.Families(0), Size, FontStyle.Regular)
+            Return New Font(font_MaterialIcons.Families(0).Name, Size, FontStyle.Regular)
         End Get
     End Property
     ''' <summary>

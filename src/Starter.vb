@@ -34,6 +34,7 @@ Public Module Starter
     Public Homepage As String = "www.c4timekeeper.example"
     Public PackageName As String = "C4Timekeeper"
     Public vorZeichen As String = ""
+    Public bluetooth As clsBlueGps
 
     ''' <summary>
     ''' Wheel circumference in metres, from the setting txtAbrollumfang.

@@ -22,8 +22,7 @@ Public Class BluetoothGpsTests
 
     <Fact>
     Public Sub SelectedReceiverConnectsAndSendsSatellitesAndLocation()
-        Starter.myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Starter.InitStarter()
+        TestApp.Init()
         Environment.SetEnvironmentVariable("C4T_GPS_OFFSET_MS", "3000")
         Dim Gps As New clsBlueGps
         Dim Sats As List(Of GPSSatellite) = Nothing

@@ -6,8 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class PreferenceScreenTests
     Shared Sub New()
-        If language Is Nothing Then myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        InitStarter()
+        TestApp.Init()
     End Sub
 
     Private Shared Function AllControls(ctl As Control) As List(Of Control)
