@@ -1215,6 +1215,12 @@ Public Class frmMain
     End Sub
 
     Private Sub ShowAppname()
+        ' The title carries the licence state: the end of a valid licence, else the lite mark.
+        If InApp.IsLicensevalid Then
+            ToolBar1.Titel = My.Application.Info.ProductName & " - " & language.Value("strLicenseValidUpTo") & " " & InApp.LicenseValidUpTo
+        Else
+            ToolBar1.Titel = My.Application.Info.ProductName & " - " & language.Value("strLiteVersion")
+        End If
     End Sub
 
 End Class
