@@ -17,7 +17,13 @@ Module LicenseServer
 
     Sub Main(args() As String)
         Dim Listener As New HttpListener
-        For Each Host In {"127.0.0.1"}
+        ' The listener matches requests by host name and listens where the name resolves; the hosts
+        ' file must point both names at 127.0.0.1, so it listens on the loopback address only.
+        For Each Host In {"www.license-server.example", "www.google.com"}
+            If Not Array.Exists(Dns.GetHostAddresses(Host), Function(a) IPAddress.IsLoopback(a)) Then
+                Console.WriteLine(Host & " does not point at 127.0.0.1: add it to the hosts file")
+                Return
+            End If
             Listener.Prefixes.Add("http://" & Host & ":" & args(0) & "/")
         Next
         Listener.Start()

@@ -1,0 +1,108 @@
+Imports System.Threading
+
+''' <summary>
+''' Starts the licence server stand-in on port 80 for the tests of a class and stops it after them.
+''' The hosts file must point www.license-server.example and www.google.com at 127.0.0.1 (README).
+''' </summary>
+Public Class LicenseServerFixture
+    Implements IDisposable
+    Private ReadOnly Server As Process
+
+    Public Sub New()
+        Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LicenseServer.exe")
+        Server = Process.Start(New ProcessStartInfo("mono", """" & Exe & """ 80") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Line As String = Server.StandardOutput.ReadLine()
+        If Line <> "listening on port 80" Then Throw New InvalidOperationException("licence server stand-in did not start: " & Line)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Server.Kill()
+    End Sub
+End Class
+
+<Collection("Forms")>
+Public Class LicenseTests
+    Implements IClassFixture(Of LicenseServerFixture)
+
+    Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
+        Dim Until As Date = Date.Now.AddSeconds(Seconds)
+        While Not Condition() AndAlso Date.Now < Until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return Condition()
+    End Function
+
+    ''' <summary>
+    ''' The program's state as frmMain_Load leaves it, with the HTTP jobs finishing on this thread.
+    ''' </summary>
+    Private Shared Function NewInAppBilling() As clsInAppBilling
+        Starter.myUserAppDataPath = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Starter.InitStarter()
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Return New clsInAppBilling
+    End Function
+
+    <Fact>
+    Public Sub LicenceFileRoundTrip()
+        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(Dir)
+        Dim Row As New clsMap
+        Row.Put("appname", "C4Timekeeper")
+        Row.Put("user_uid", "anna@example.org")
+        Row.Put("lizenzkey", "3F0A1-9C2E4-0B7D5-A1163")
+        Row.Put("product", "1month")
+        Row.Put("lizenzend", "86400000")
+        Dim Written As New clsLicense
+        Written.MapToLizenzfile(Row, IO.Path.Combine(Dir, "test.lic"))
+
+        Dim Read As New clsLicense
+        Read.LoadLicense(IO.Path.Combine(Dir, "test.lic"))
+        Assert.Equal("C4Timekeeper", Read.Appname)
+        Assert.Equal("anna@example.org", Read.User_uid)
+        Assert.Equal("3F0A1-9C2E4-0B7D5-A1163", Read.Lizenzkey)
+        Assert.Equal("1month", Read.Product)
+        Assert.Equal(86400000L, Read.Lizenzend)
+
+        ' Without a file every value is empty, which sends clsInAppBilling to Activatelicense.
+        Read.LoadLicense(IO.Path.Combine(Dir, "missing.lic"))
+        Assert.Equal("", Read.Appname)
+        Assert.Equal(0L, Read.Lizenzend)
+    End Sub
+
+    <Fact>
+    Public Sub PriceListComesFromTheLicenceServer()
+        Dim InApp As clsInAppBilling = NewInAppBilling()
+        Dim Prices As clsMap = Nothing
+        AddHandler InApp.RequestProductsInformation, Sub(p) Prices = p
+        InApp.GetProductsInformation(InApp.Product_1year & "," & InApp.Product_6month & "," & InApp.Product_1month)
+        Assert.True(WaitFor(Function() Prices IsNot Nothing, 10))
+        Assert.Equal("19.99", Prices.GetKey("1year"))
+        Assert.Equal("11.99", Prices.GetKey("6month"))
+        Assert.Equal("2.99", Prices.GetKey("1month"))
+        Assert.False(InApp.IsLicensevalid)
+    End Sub
+
+    <Fact>
+    Public Sub RestoreIsRefused()
+        Dim InApp As clsInAppBilling = NewInAppBilling()
+        Dim Refused As Boolean
+        Dim Closer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        If TypeOf f Is CustomDialog Then
+                                            CType(f.Controls.Find("clsRestoreProdukt", True)(0), clsRestoreProdukt).txtLizenzkey.Text = "3F0A19C2E40B7D5A1163"
+                                            f.DialogResult = DialogResult.Yes
+                                        ElseIf f.Text = Starter.language.Value("strProductNotRestored") Then
+                                            Refused = True
+                                            f.Close()
+                                        End If
+                                    Next
+                                End Sub
+        Closer.Start()
+        InApp.RestoreTransactions()
+        Assert.True(WaitFor(Function() Refused, 10))
+        Closer.Stop()
+        Assert.False(InApp.IsLicensevalid)
+    End Sub
+End Class
