@@ -9,6 +9,8 @@ done
 if [ -n "$need" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
+# The licence tests start the licence server stand-in on port 80; both host names the code calls point at it.
+grep -q "www.license-server.example" /etc/hosts || echo "127.0.0.1 www.license-server.example www.google.com" >> /etc/hosts
 dotnet build tests/C4Timekeeper.Tests.vbproj -nologo -v q
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all

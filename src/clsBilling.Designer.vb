@@ -50,11 +50,11 @@ Partial Class clsBilling
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 9
-        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 50.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 60.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
-        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 50.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 60.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
-        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 50.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 60.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 30.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
@@ -65,10 +65,10 @@ Partial Class clsBilling
         'rbtBillingId1
         '
         Me.rbtBillingId1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.rbtBillingId1.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rbtBillingId1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbtBillingId1.Location = New System.Drawing.Point(3, 0)
         Me.rbtBillingId1.Name = "rbtBillingId1"
-        Me.rbtBillingId1.Size = New System.Drawing.Size(614, 50)
+        Me.rbtBillingId1.Size = New System.Drawing.Size(614, 60)
         Me.rbtBillingId1.TabIndex = 0
         Me.rbtBillingId1.UseVisualStyleBackColor = True
         '
@@ -76,7 +76,7 @@ Partial Class clsBilling
         '
         Me.lblInfo1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lblInfo1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblInfo1.Location = New System.Drawing.Point(3, 50)
+        Me.lblInfo1.Location = New System.Drawing.Point(3, 60)
         Me.lblInfo1.Name = "lblInfo1"
         Me.lblInfo1.Size = New System.Drawing.Size(614, 30)
         Me.lblInfo1.TabIndex = 1
@@ -85,10 +85,10 @@ Partial Class clsBilling
         'rbtBillingId2
         '
         Me.rbtBillingId2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.rbtBillingId2.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rbtBillingId2.Location = New System.Drawing.Point(3, 80)
+        Me.rbtBillingId2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rbtBillingId2.Location = New System.Drawing.Point(3, 90)
         Me.rbtBillingId2.Name = "rbtBillingId2"
-        Me.rbtBillingId2.Size = New System.Drawing.Size(614, 50)
+        Me.rbtBillingId2.Size = New System.Drawing.Size(614, 60)
         Me.rbtBillingId2.TabIndex = 2
         Me.rbtBillingId2.UseVisualStyleBackColor = True
         '
@@ -96,7 +96,7 @@ Partial Class clsBilling
         '
         Me.lblInfo2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lblInfo2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblInfo2.Location = New System.Drawing.Point(3, 130)
+        Me.lblInfo2.Location = New System.Drawing.Point(3, 150)
         Me.lblInfo2.Name = "lblInfo2"
         Me.lblInfo2.Size = New System.Drawing.Size(614, 30)
         Me.lblInfo2.TabIndex = 3
@@ -105,10 +105,10 @@ Partial Class clsBilling
         'rbtBillingId3
         '
         Me.rbtBillingId3.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.rbtBillingId3.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rbtBillingId3.Location = New System.Drawing.Point(3, 160)
+        Me.rbtBillingId3.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rbtBillingId3.Location = New System.Drawing.Point(3, 180)
         Me.rbtBillingId3.Name = "rbtBillingId3"
-        Me.rbtBillingId3.Size = New System.Drawing.Size(614, 50)
+        Me.rbtBillingId3.Size = New System.Drawing.Size(614, 60)
         Me.rbtBillingId3.TabIndex = 4
         Me.rbtBillingId3.UseVisualStyleBackColor = True
         '
@@ -116,7 +116,7 @@ Partial Class clsBilling
         '
         Me.lblInfo3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lblInfo3.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblInfo3.Location = New System.Drawing.Point(3, 210)
+        Me.lblInfo3.Location = New System.Drawing.Point(3, 240)
         Me.lblInfo3.Name = "lblInfo3"
         Me.lblInfo3.Size = New System.Drawing.Size(614, 30)
         Me.lblInfo3.TabIndex = 5
@@ -126,7 +126,7 @@ Partial Class clsBilling
         '
         Me.lblLicenseNote.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lblLicenseNote.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblLicenseNote.Location = New System.Drawing.Point(3, 240)
+        Me.lblLicenseNote.Location = New System.Drawing.Point(3, 270)
         Me.lblLicenseNote.Name = "lblLicenseNote"
         Me.lblLicenseNote.Size = New System.Drawing.Size(614, 40)
         Me.lblLicenseNote.TabIndex = 6
@@ -136,7 +136,7 @@ Partial Class clsBilling
         '
         Me.txtEMail.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtEMail.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtEMail.Location = New System.Drawing.Point(3, 280)
+        Me.txtEMail.Location = New System.Drawing.Point(3, 310)
         Me.txtEMail.Name = "txtEMail"
         Me.txtEMail.Size = New System.Drawing.Size(614, 35)
         Me.txtEMail.TabIndex = 7

@@ -6,6 +6,12 @@ Public Class clsMailto
     ''' Subject and body go URL-encoded into a mailto: link (a space as %20, a line break as %0D%0A).
     ''' </summary>
     Public Sub MailTo(Address As String, Subject As String, Body As String)
-        Process.Start("mailto:" & Address & "?subject=" & Uri.EscapeDataString(Subject) & "&body=" & Uri.EscapeDataString(Body))
+        Dim Link As String = "mailto:" & Address & "?subject=" & Uri.EscapeDataString(Subject) & "&body=" & Uri.EscapeDataString(Body)
+        ' Mono opens no link by itself, so on Unix the desktop's opener (xdg-utils) hands it on.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", Link)
+        Else
+            Process.Start(Link)
+        End If
     End Sub
 End Class

@@ -37,8 +37,7 @@ Public Class LicenseTests
     ''' The program's state as frmMain_Load leaves it, with the HTTP jobs finishing on this thread.
     ''' </summary>
     Private Shared Function NewInAppBilling() As clsInAppBilling
-        Starter.myUserAppDataPath = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        Starter.InitStarter()
+        TestApp.Init()
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Return New clsInAppBilling
     End Function
