@@ -22,7 +22,12 @@ End Class
 
 <Collection("Forms")>
 Public Class LicenseTests
-    Implements IClassFixture(Of LicenseServerFixture)
+    Implements IClassFixture(Of LicenseServerFixture), IDisposable
+    Private ReadOnly OldContext As SynchronizationContext = SynchronizationContext.Current
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SynchronizationContext.SetSynchronizationContext(OldContext)
+    End Sub
 
     Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
         Dim Until As Date = Date.Now.AddSeconds(Seconds)
