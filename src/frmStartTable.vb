@@ -21,7 +21,7 @@ Public Class frmStartTable
         ToolBar1.SubTitel = ""
         ToolBar1.UpIndicator = clsToolBar.IndicatorType.Indicator_Back
 
-        ToolBar1.AddBarButton(ChrW(&HF014), "mnuDeleteAll", True)
+        ToolBar1.AddBarButton(CStr(&HF014), "mnuDeleteAll", True)
 
         ToolBar1.BackColor = frmMain.BackColorDark
         Keyboard = New frmKeyboard
