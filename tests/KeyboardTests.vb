@@ -1,6 +1,5 @@
 Imports System.IO
 
-<Collection("Forms")>
 Public Class KeyboardTests
     Public Sub New()
         If Starter.language Is Nothing Then

@@ -1,4 +1,3 @@
-<Collection("Forms")>
 Public Class MsgBoxTests
     ''' <summary>
     ''' frmMain.btnSave_Click saves on Yes and asks for a name on Cancel: Positive gives Yes,

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Reflection
 
-<Collection("Forms")>
 Public Class StartTableTests
     Public Sub New()
         If Starter.language Is Nothing Then

@@ -1,6 +1,5 @@
 Imports System.Threading
 
-<Collection("Forms")>
 Public Class ToastTests
     Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
         Dim Until As Date = Date.Now.AddSeconds(Seconds)
