@@ -7,6 +7,8 @@ Public Class StartTableTests
             Starter.myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
             Starter.InitStarter()
         End If
+        ' The start tables read frmMain.InApp, which frmMain_Load sets, as at program start.
+        If Not frmMain.Visible Then frmMain.Show()
     End Sub
 
     ''' <summary>
