@@ -8,7 +8,8 @@ Public Class StartTableTests
             Starter.InitStarter()
         End If
         ' The start tables read frmMain.InApp, which frmMain_Load sets, as at program start.
-        If Not frmMain.Visible Then frmMain.Show()
+        Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
     End Sub
 
     ''' <summary>
