@@ -2,10 +2,7 @@ Imports System.IO
 
 Public Class KeyboardTests
     Public Sub New()
-        If Starter.language Is Nothing Then
-            Starter.myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-            Starter.InitStarter()
-        End If
+        TestApp.Init()
     End Sub
 
     ''' <summary>

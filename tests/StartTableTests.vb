@@ -3,10 +3,7 @@ Imports System.Reflection
 
 Public Class StartTableTests
     Public Sub New()
-        If Starter.language Is Nothing Then
-            Starter.myUserAppDataPath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-            Starter.InitStarter()
-        End If
+        TestApp.Init()
         ' The start tables read frmMain.InApp, which frmMain_Load sets, as at program start.
         Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
         If Not Main.Visible Then Main.Show()
