@@ -1,0 +1,60 @@
+''' <summary>
+''' The device menus of frmMain, called as its menu calls them (CallByName on the item's name).
+''' </summary>
+<Collection("Forms")>
+Public Class DeviceMenuTests
+    Private ReadOnly Main As frmMain
+
+    Public Sub New()
+        TestApp.Init()
+        Main = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Sync mode GPS, menu BT GPS, OK in the device dialog: the receiver's clock runs 3 s ahead, so
+    ''' the main clock's offset lngTimer becomes about -3000.
+    ''' </summary>
+    <Fact>
+    Public Sub BtGpsReceiverSetsTheClockOffset()
+        Dim OldMode As String = manager.GetString("lstClockSynchModus")
+        manager.SetString("lstClockSynchModus", "GPS")
+        Environment.SetEnvironmentVariable("C4T_GPS_OFFSET_MS", "3000")
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.AcceptButton IsNot Nothing)
+                                 If Dialog Is Nothing Then Return
+                                 Tmr.Stop()
+                                 Dialog.AcceptButton.PerformClick()
+                             End Sub
+        Tmr.Start()
+        CallByName(Main, "mnuBtDevice_Click", CallType.Method)
+        Dim Until As Date = Date.Now.AddSeconds(5)
+        While Math.Abs(lngTimer + 3000) > 200 AndAlso Date.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        manager.SetString("lstClockSynchModus", OldMode)
+        Environment.SetEnvironmentVariable("C4T_GPS_OFFSET_MS", Nothing)
+        Dim Offset As Long = lngTimer
+        lngTimer = 0
+        Assert.True(Main.BtGps.IsConnected)
+        Assert.InRange(Offset, -3200L, -2800L)
+    End Sub
+
+    ''' <summary>
+    ''' Without a sensor kit, menu USB button ends in its not-found toast; a trigger line from the
+    ''' kit ("b"), fed to the reader its serial port fills, records a stop in the main table.
+    ''' </summary>
+    <Fact>
+    Public Sub UsbButtonNotFoundAndATriggerRecordsAStop()
+        CallByName(Main, "mnuUsbDevice_Click", CallType.Method)
+        Assert.Contains(Application.OpenForms.OfType(Of ToastMessageShow)(),
+                        Function(t) t.lblMessage.Text = language.Value("strUSBDeviceNotFound"))
+        Assert.False(Main.Usb.IsConnected)
+        Dim Rows As Integer = Main.scrTable.GetSize
+        Dim Reader As clsAsynctext = GetType(clsFelUsb).GetField("_asynctext", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.Usb)
+        Reader.UsbData(Encoding.ASCII.GetBytes("b" & vbLf))
+        Assert.Equal(Rows + 1, Main.scrTable.GetSize)
+    End Sub
+End Class
