@@ -94,4 +94,58 @@ Public Class PreferenceScreenTests
         pm.SetString("lstClockSynchModus", language.Value("Manuell"))
         pm.SetString("delaytime", "0")
     End Sub
+
+    ''' <summary>
+    ''' Releases the mouse over ctl, which raises clsButton.Click and the tool bar's back arrow.
+    ''' </summary>
+    Private Shared Sub MouseUp(ctl As Control)
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Opens the settings from frmMain's menu and leaves them by the back arrow; act runs on the
+    ''' open screen first.
+    ''' </summary>
+    Private Shared Sub Settings(Main As frmMain, act As Action(Of frmPreferenceScreen))
+        WhenOpen(Of frmPreferenceScreen)(Sub(f)
+                                             act(f)
+                                             MouseUp(f.ToolBar1.lblUpIndicator)
+                                         End Sub)
+        CallByName(Main, "mnuSettings_Click", CallType.Method)
+    End Sub
+
+    ''' <summary>
+    ''' Settings from the menu, as the user sets them: precision 1/1000 in the list dialog and a
+    ''' delay of 2 s. frmMain applies them on return: the next stop shows milliseconds and a second
+    ''' stop within 2 s is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuSettingsRuleTheNextStops()
+        Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
+        ' The table in normal mode, as frmMain shows it unless an extra file was opened.
+        IsStopmodusNormal = True
+        manager.SetString("lstPrecision", "1/100")
+        WhenOpen(Of InputComboBox)(Sub(f)
+                                       f.cbx.SelectedItem = "1/1000"
+                                       f.btnOK.PerformClick()
+                                   End Sub)
+        Settings(Main, Sub(f)
+                           ClickOn(Find(f, language.Value("prefPrecision")))
+                           AllControls(f).OfType(Of TrackBar).First.Value = 2
+                       End Sub)
+        Dim Rows As Integer = Main.scrTable.GetSize
+        MouseUp(Main.btnStop.Button1)
+        MouseUp(Main.btnStop.Button1)
+        Dim Row As layItemNormal = Main.scrTable.items(Rows)
+        Dim Shown As String = Row.lblStartTime.Text
+
+        ' The defaults back in frmMain the same way, for the tests after this one.
+        manager.SetString("lstPrecision", "1/100")
+        manager.SetString("delaytime", "0")
+        Settings(Main, Sub(f)
+                       End Sub)
+        Assert.Matches("^\d\d:\d\d:\d\d\.\d{3}$", Shown)
+        Assert.Equal(Rows + 1, Main.scrTable.GetSize)
+    End Sub
 End Class
