@@ -934,17 +934,18 @@ Public Class frmMain
                     Dim layLine As layItemExtra = CType(scrTable.GetPanel(i).Parent, layItemExtra)
                     Dim myLine As clsLogline = scrTable.GetValue(i)
                     If Log.Number = myLine.Number Then
+                        ' The ideal time moves with the start time and keeps the targets of the
+                        ' earlier laps added in. For example, start 10:00:00 moved to 10:01:00
+                        ' moves the second lap's ideal 10:05:00 to 10:06:00.
+                        myLine.IdealTime = myLine.IdealTime + Keyboard.Value - myLine.StartTime
                         myLine.StartTime = Keyboard.Value
-                        ' The ideal time is recalculated as start plus target. For example, start
-                        ' 10:00:00 plus target 00:05:00 gives ideal 10:05:00.
-                        myLine.IdealTime = Keyboard.Value + myLine.TargetTime
                         layLine.lblStarttime.Text = getConvertTickTo_HHmmss(Keyboard.Value)
                         layLine.lblIdealTime.Text = getConvertTickTo_HHmmss(myLine.IdealTime)
                     End If
                 Next
             Else
+                Log.IdealTime = Log.IdealTime + Keyboard.Value - Log.StartTime
                 Log.StartTime = Keyboard.Value
-                Log.IdealTime = Keyboard.Value + Log.TargetTime
                 pnlLine.lblStarttime.Text = getConvertTickTo_HHmmss(Keyboard.Value)
                 pnlLine.lblIdealTime.Text = getConvertTickTo_HHmmss(Log.IdealTime)
             End If

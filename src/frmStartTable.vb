@@ -114,6 +114,7 @@ Public Class frmStartTable
         Dim input As String = InputBox(language.Value("UserNumber"), language.Value("EditChange"), layitem.lblNumber.Text)
         If input.Trim.Length <> 0 Then
             layitem.lblNumber.Text = input.Trim
+            CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).Number = input.Trim
         End If
 
     End Sub

@@ -141,7 +141,7 @@ Public Class frmStartTableExtra
 
             Next
 
-            scrTable.ScrollToItem(scrTable.GetSize - 1)
+            scrTable.ScrollToItem(scrTable.GetSize)
 
             ' A table rebuilt from the backup counts as unsaved. One opened from a saved file
             ' counts as saved.
@@ -184,10 +184,11 @@ Public Class frmStartTableExtra
 
         Dim UsernameGerman As String = language.Value("UserNumber")
         Dim sNrNeu As String = InputBox(UsernameGerman, language.Value("EditChange"), style.lblNumber.Text)
-        ' Blank input, including Cancel, keeps the number. Only the label changes, and the row's
-        ' Number stays as it was.
+        ' Blank input, including Cancel, keeps the number. The label and the row's Number change
+        ' together, so the saved file keeps the new number.
         If sNrNeu.Trim.Length <> 0 Then
             style.lblNumber.Text = sNrNeu.Trim
+            CType(scrTable.GetValue(scrTable.GetItemFromView(style)), clsLogline).Number = sNrNeu.Trim
         End If
 
     End Sub

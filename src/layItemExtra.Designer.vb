@@ -241,7 +241,7 @@ Partial Class layItemExtra
         Me.TableLayoutPanel4.ColumnCount = 2
         Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel4.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel4.Controls.Add(Me.lblCol5, 0, 0)
+        Me.TableLayoutPanel4.Controls.Add(Me.lblCol5, 1, 0)
         Me.TableLayoutPanel4.Controls.Add(Me.lblCol4, 0, 0)
         Me.TableLayoutPanel4.Location = New System.Drawing.Point(3, 133)
         Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
@@ -259,8 +259,8 @@ Partial Class layItemExtra
         Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
         Me.TableLayoutPanel5.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel5.Controls.Add(Me.lblCol3, 0, 0)
-        Me.TableLayoutPanel5.Controls.Add(Me.lblCol2, 0, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.lblCol3, 2, 0)
+        Me.TableLayoutPanel5.Controls.Add(Me.lblCol2, 1, 0)
         Me.TableLayoutPanel5.Controls.Add(Me.lblCol1, 0, 0)
         Me.TableLayoutPanel5.Location = New System.Drawing.Point(3, 51)
         Me.TableLayoutPanel5.Name = "TableLayoutPanel5"
