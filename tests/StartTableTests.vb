@@ -13,7 +13,44 @@ Public Class StartTableTests
     ''' Raises a protected On... method, as a mouse click on the control would.
     ''' </summary>
     Private Shared Sub Raise(Target As Control, Method As String, e As EventArgs)
-        GetType(Control).GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {e})
+        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next boxes that are no form of the program (MsgBox, InputBox) in turn: types Text
+    ''' into a box's text field, if it has one, and closes it with the next result. Returns the titles.
+    ''' </summary>
+    Private Shared Function AnswerBoxes(Text As String, ParamArray Results() As DialogResult) As List(Of String)
+        Dim Titles As New List(Of String), Answered As New List(Of Form)
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Box = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso Not Answered.Contains(f) AndAlso f.GetType.Assembly IsNot GetType(frmMain).Assembly)
+                                 If Box Is Nothing Then Return
+                                 Answered.Add(Box)
+                                 Titles.Add(Box.Text)
+                                 For Each Field In Box.Controls.OfType(Of TextBox)
+                                     Field.Text = Text
+                                 Next
+                                 Box.DialogResult = Results(Titles.Count - 1)
+                                 If Titles.Count = Results.Length Then Tmr.Stop()
+                             End Sub
+        Tmr.Start()
+        Return Titles
+    End Function
+
+    ''' <summary>
+    ''' Opens, in the next list of saved files, the last file whose name ends in Ending.
+    ''' </summary>
+    Private Shared Sub AnswerOpen(Ending As String)
+        WhenShown.Answer(Of frmShowSavedLaps)(Sub(f) Raise(f.clvStoredEmail.items.OfType(Of layItemSavedLap).Last(Function(r) r.lblFilename.Text.EndsWith(Ending)).lblOpen, "OnClick", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>
+    ''' Opens a row's menu as a mouse press on its icon does and clicks the entry.
+    ''' </summary>
+    Private Shared Sub ClickMenu(Menu As ContextMenuStrip, Opener As Label, Entry As String)
+        Raise(Opener, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Raise(Menu, "OnItemClicked", New ToolStripItemClickedEventArgs(Menu.Items(Entry)))
     End Sub
 
     Private Shared Sub Press(Button As clsButton)
@@ -67,5 +104,112 @@ Public Class StartTableTests
             Assert.Equal("00:03:00", Second.btnTargetTime.Text)
             Assert.Equal(180000L, CType(Table.scrTable.GetValue(1), clsLogline).TargetTime)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartTableSavedWithAnEditedNumberOpensAgain()
+        Using Table As New frmStartTable
+            Table.Show()
+            Table.rbtn60.Checked = True
+            For i As Integer = 1 To 3
+                Press(Table.btnStop)
+            Next
+            Dim Starts = Table.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.StartTime).ToList()
+            Assert.Equal({60000L, 60000L}, {Starts(1) - Starts(0), Starts(2) - Starts(1)})
+            AnswerBoxes("", DialogResult.Yes)
+            Raise(CType(Table.scrTable.items(0), layItemNormal).lblDelete, "OnClick", EventArgs.Empty)
+            AnswerBoxes("17", DialogResult.OK)
+            Raise(CType(Table.scrTable.items(1), layItemNormal).lblEdit, "OnClick", EventArgs.Empty)
+            AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
+            Press(Table.btnSave)
+            Assert.Equal(0, Table.scrTable.GetSize)
+
+            AnswerOpen("_Start")
+            Press(Table.btnOpen)
+            Dim Rows = Table.scrTable.values.Cast(Of clsLogline)
+            Assert.Equal({"2", "17"}, Rows.Select(Function(l) CStr(l.Number)))
+            ' A new starter's time counts from year 1, an opened one from midnight: the same time of day.
+            Assert.Equal(Starts.Skip(1).Select(Function(t) t Mod B4xTicksPerDay()), Rows.Select(Function(l) l.StartTime))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenamedUserOfTheExtraStartTableIsSavedAndOpensAgain()
+        Using Table As New frmStartTableExtra
+            Table.Show()
+            Press(Table.btnAddUser)
+            AnswerBoxes("7", DialogResult.OK)
+            ClickMenu(Table.cxtMenu, CType(Table.scrTable.items(0), layItemStartExtra).lblMenu, "mnuRenameUser")
+            AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
+            Press(Table.btnSave)
+
+            AnswerOpen("_StartX")
+            Press(Table.btnOpen)
+            Assert.Equal("7", CType(Table.scrTable.items(0), layItemStartExtra).lblNumber.Text)
+            Assert.Equal("7", CType(Table.scrTable.GetValue(0), clsLogline).Number)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes an extra start list for number 5 that started two minutes ago with laps of one and two
+    ''' minutes, opens it through the main window's menu and returns its rows: the first lap's ideal
+    ''' time is a minute ago, the second's a minute ahead.
+    ''' </summary>
+    Private Shared Function OpenExtraListInMain(Main As frmMain, ByRef Start As Long) As List(Of layItemExtra)
+        Start = ((B4xDatetimeNow() - GetTicksToDay()) \ 1000) * 1000 - 120000
+        Dim Name As String = "00000000_" & Path.GetRandomFileName().Substring(0, 6) & "_StartX"
+        File.WriteAllLines(Path.Combine(myUserAppDataPath, PathLogFiles, Name & ".csv"), Enumerable.Repeat(", , , , , , ", 8).Concat({
+            "N.,Starttime,TargetTime,IdealTime,StopTime,Difference,UserId",
+            "5," & getConvertTickTo_HHmmss(Start) & ",00:01:00,00:00:00,00:00:00,00:00:00,1",
+            "5," & getConvertTickTo_HHmmss(Start) & ",00:02:00,00:00:00,00:00:00,00:00:00,1"}))
+        AnswerOpen(Name)
+        Main.mnuStartTableExtraOpen_Click()
+        Return Main.scrTable.items.Cast(Of layItemExtra).ToList()
+    End Function
+
+    <Fact>
+    Public Sub ExtraListInTheMainWindowStopsTheActiveRowAgainstItsIdealTime()
+        Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        Dim Rows = OpenExtraListInMain(Main, 0)
+        Dim Lines = Main.scrTable.values.Cast(Of clsLogline).ToList()
+        Dim Row = Rows(0)
+        ' Each caption sits over its value (the columns differ by a pixel).
+        Dim Values = {Row.lblStarttime, Row.lblTargetTime, Row.lblIdealTime, Row.lblStoptime, Row.lblDifference}
+        Dim Captions = {Row.lblCol1, Row.lblCol2, Row.lblCol3, Row.lblCol4, Row.lblCol5}
+        Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.InRange(Captions(i).Left - Values(i).Left, -2, 2))
+
+        Dim Boxes = AnswerBoxes("", DialogResult.OK)
+        Press(Main.btnStop)
+        Assert.Equal({language.Value("ItemNotActive")}, Boxes)
+        Assert.Equal({0L, 0L}, Lines.Select(Function(l) l.StopTime))
+
+        For i As Integer = 0 To 1
+            Raise(Rows(i).imgActiv, "OnClick", EventArgs.Empty)
+            Press(Main.btnStop)
+            Assert.Equal(getConvertTickTo_HHmmssms(Lines(i).StopTime, Precision), Rows(i).lblStoptime.Text)
+            Assert.Equal(getConvertTickTo_HHmmssms(Lines(i).difference, Precision), Rows(i).lblDifference.Text)
+        Next
+        Assert.InRange(Lines(0).difference, 60000L, 62000L)
+        Assert.InRange(Lines(1).difference, -60000L, -58000L)
+        Assert.Equal({Color.FromArgb(0, 128, 0), Color.Red}, Rows.Select(Function(r) r.lblDifference.ForeColor))
+        AnswerBoxes("", DialogResult.Yes)
+        Main.mnuDeleteAll_Click()
+    End Sub
+
+    <Fact>
+    Public Sub ChangingAllStartTimesOfANumberMovesTheirIdealTimes()
+        Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        Dim Start As Long
+        Dim Rows = OpenExtraListInMain(Main, Start)
+        Dim Lines = Main.scrTable.values.Cast(Of clsLogline).ToList()
+        Assert.Equal({Start + 60000, Start + 180000}, Lines.Select(Function(l) l.IdealTime))
+
+        AnswerKeyboard(getConvertTickTo_HHmmss(Start + 60000).Replace(":", ""))
+        ClickMenu(Main.cxtMenu, Rows(1).lblCxtmenu, "AllStarttimes")
+        Assert.Equal({Start + 60000, Start + 60000}, Lines.Select(Function(l) l.StartTime))
+        Assert.Equal({Start + 120000, Start + 240000}, Lines.Select(Function(l) l.IdealTime))
+        Assert.Equal(getConvertTickTo_HHmmss(Start + 240000), Rows(1).lblIdealTime.Text)
+        AnswerBoxes("", DialogResult.Yes)
+        Main.mnuDeleteAll_Click()
     End Sub
 End Class
