@@ -82,6 +82,7 @@ Public Class frmMain
         GpsTimer.Enabled = True
         Keyboard = New frmKeyboard
         InApp = New clsInAppBilling
+        Call ShowAppname()
 
         UpdateSetting()
         IsFileChanged = False
