@@ -3,7 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 need=""
-for p in mono-complete xvfb xauth libgdiplus fonts-font-awesome fonts-material-design-icons-iconfont; do
+for p in mono-complete xvfb xauth libgdiplus fonts-font-awesome fonts-material-design-icons-iconfont xdg-utils; do
   dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
