@@ -61,10 +61,15 @@ Public Module Starter
         End If
     End Sub
 
+    ''' <summary>
+    ''' One player for every beep: under Mono each player opens its own sound device and keeps it open.
+    ''' beep_kurz ends in silence to 0.8 s, as Mono's player starts the device only once 0.5 s is queued.
+    ''' </summary>
+    Private BeepPlayer As SoundPlayer
+
     Public Sub Start_beep200()
-        Using player As New SoundPlayer(New MemoryStream(My.Resources.beep_kurz))
-            player.Play()
-        End Using
+        If BeepPlayer Is Nothing Then BeepPlayer = New SoundPlayer(New MemoryStream(My.Resources.beep_kurz))
+        BeepPlayer.Play()
     End Sub
 End Module
 
