@@ -381,6 +381,7 @@ Public Class frmMain
         ' A blank entry, including a cancelled InputBox, keeps the old number.
         If NewUserNr.Trim.Length <> 0 Then
             layItem.lblNumber.Text = NewUserNr.Trim
+            CType(scrTable.GetValue(scrTable.GetItemFromView(layItem)), clsLogline).Number = NewUserNr.Trim
         End If
     End Sub
 

@@ -1,17 +1,39 @@
+Imports System.Threading
+
 Public Class SincronizeTests
+    Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
+        Dim Until As Date = Date.Now.AddSeconds(Seconds)
+        While Not Condition() AndAlso Date.Now < Until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return Condition()
+    End Function
+
+    ''' <summary>
+    ''' True once the main window's clock shows the PC clock plus AheadMs.
+    ''' </summary>
+    Private Shared Function ClockShows(Main As frmMain, AheadMs As Long) As Boolean
+        Return WaitFor(Function() Main.lblClock.Text = getConvertTickTo_HHmmss(DateTime.Now.Ticks \ TimeSpan.TicksPerMillisecond + AheadMs), 2)
+    End Function
+
+    ''' <summary>
+    ''' Menu Synchronize of the main window: "+1 sec." twice and OK put its clock two seconds ahead of
+    ''' the PC clock; the dialog opens again on that offset, and Reset with OK brings the clock back.
+    ''' </summary>
     <Fact>
     Public Sub ManualSyncMovesTheClockAndResetReturnsIt()
         TestApp.Init()
+        Dim Main As frmMain = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
         Starter.lngTimer = 0
         WhenShown.Answer(Of frmSincronize)(Sub(f)
                                                f.btnPlus1000.PerformClick()
                                                f.btnPlus1000.PerformClick()
                                                f.btnOK.PerformClick()
                                            End Sub)
-        Assert.Equal(DialogResult.OK, New frmSincronize().ShowDialog())
-        ' As frmMain.mnuSincronize_Click does after OK; its clock shows local time minus lngTimer.
-        Starter.lngTimer = Starter.lngTimer * -1
-        Assert.Equal(-2000L, Starter.lngTimer)
+        CallByName(Main, "mnuSincronize_Click", CallType.Method)
+        Assert.True(ClockShows(Main, 2000))
 
         Dim shown As String = ""
         WhenShown.Answer(Of frmSincronize)(Sub(f)
@@ -19,9 +41,9 @@ Public Class SincronizeTests
                                                f.btnReset.PerformClick()
                                                f.btnOK.PerformClick()
                                            End Sub)
-        Assert.Equal(DialogResult.OK, New frmSincronize().ShowDialog())
-        Starter.lngTimer = Starter.lngTimer * -1
-        Assert.EndsWith("2 sec.", shown)
+        CallByName(Main, "mnuSincronize_Click", CallType.Method)
+        Assert.EndsWith(" 2 sec.", shown)
+        Assert.True(ClockShows(Main, 0))
         Assert.Equal(0L, Starter.lngTimer)
     End Sub
 End Class

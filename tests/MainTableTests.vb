@@ -1,0 +1,121 @@
+Imports System.IO
+
+''' <summary>
+''' The stop table of the main window, as the program shows it: rows from its Stop button, the row
+''' icons, the toolbar's trash and the backup a new start reads.
+''' </summary>
+Public Class MainTableTests
+    Private ReadOnly Main As frmMain
+
+    Public Sub New()
+        TestApp.Init()
+        Main = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
+        ' Each test starts on an empty table, emptied as the user does.
+        If Main.scrTable.GetSize > 0 Then
+            AnswerBox("", DialogResult.Yes)
+            Main.mnuDeleteAll_Click()
+        End If
+    End Sub
+
+    Private Shared ReadOnly Property BackupFile As String
+        Get
+            Return Path.Combine(Starter.myUserAppDataPath, Starter.BackupPath, "Backup.tmp")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Raises a protected On... method, as the mouse would.
+    ''' </summary>
+    Private Shared Sub Raise(Target As Control, Method As String, e As EventArgs)
+        GetType(Control).GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {e})
+    End Sub
+
+    Private Sub PressStop()
+        Raise(Main.btnStop.Button1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next box that is no form of the program (MsgBox, InputBox): types Text into its
+    ''' text field, if it has one, and closes it with Result.
+    ''' </summary>
+    Private Shared Sub AnswerBox(Text As String, Result As DialogResult)
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Box = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Assembly IsNot GetType(frmMain).Assembly)
+                                 If Box Is Nothing Then Return
+                                 Tmr.Stop()
+                                 For Each Field In Box.Controls.OfType(Of TextBox)
+                                     Field.Text = Text
+                                 Next
+                                 Box.DialogResult = Result
+                             End Sub
+        Tmr.Start()
+    End Sub
+
+    Private ReadOnly Property Rows As List(Of layItemNormal)
+        Get
+            Return Main.scrTable.items.Cast(Of layItemNormal).ToList()
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub StopsGiveNumberedRowsInTheBackupAndTheSixthIsRefusedInTheLiteVersion()
+        For i As Integer = 1 To 5
+            PressStop()
+        Next
+        Dim LiteToasts = Function() Application.OpenForms.OfType(Of ToastMessageShow).Count(Function(t) t.lblMessage.Text = language.Value("LiteVersion"))
+        Dim Before As Integer = LiteToasts()
+        PressStop()
+
+        Assert.Equal({"1", "2", "3", "4", "5"}, Rows.Select(Function(r) r.lblNumber.Text))
+        Dim Lines = Main.scrTable.values.Cast(Of clsLogline).ToList()
+        Assert.Equal(Lines.Select(Function(l) getConvertTickTo_HHmmssms(l.StopTime, Precision)), Rows.Select(Function(r) r.lblStartTime.Text))
+        Assert.Equal(Before + 1, LiteToasts())
+        Assert.Equal(Lines.Select(Function(l) l.StopTime), OpenBackupFile(BackupFile).Select(Function(l) l.StopTime))
+    End Sub
+
+    <Fact>
+    Public Sub RowsAreRenumberedDeletedAloneOrMarkedAndAllGoByTheToolbarTrash()
+        For i As Integer = 1 To 4
+            PressStop()
+        Next
+        AnswerBox("42", DialogResult.OK)
+        Raise(Rows(0).lblEdit, "OnClick", EventArgs.Empty)
+        Assert.Equal("42", Rows(0).lblNumber.Text)
+        Assert.Equal("42", CType(Main.scrTable.GetValue(0), clsLogline).Number)
+
+        AnswerBox("", DialogResult.Yes)
+        Raise(Rows(1).lblDelete, "OnClick", EventArgs.Empty)
+        Assert.Equal({"42", "3", "4"}, Rows.Select(Function(r) r.lblNumber.Text))
+
+        ' Rows 3 and 4 are marked by double-click; deleting one of them deletes both.
+        Dim DoubleClick As New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)
+        Raise(Rows(1).lblNumber, "OnMouseDoubleClick", DoubleClick)
+        Raise(Rows(2).lblStartTime, "OnMouseDoubleClick", DoubleClick)
+        Assert.Equal(Color.Cyan, Rows(2).color)
+        AnswerBox("", DialogResult.Yes)
+        Raise(Rows(1).lblDelete, "OnClick", EventArgs.Empty)
+        Assert.Equal({"42"}, Rows.Select(Function(r) r.lblNumber.Text))
+
+        Dim Trash As Label = Main.ToolBar1.pnlButton.Controls.OfType(Of Label).Single(Function(l) CStr(l.Tag) = "mnuDeleteAll")
+        AnswerBox("", DialogResult.Yes)
+        Raise(Trash, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal(0, Main.scrTable.GetSize)
+        Assert.False(File.Exists(BackupFile))
+    End Sub
+
+    ''' <summary>
+    ''' The rows stopped before come back when the program starts again on the same data folder.
+    ''' </summary>
+    <Fact>
+    Public Sub NewStartRestoresTheRowsFromTheBackup()
+        PressStop()
+        PressStop()
+        Dim Shown = Rows.Select(Function(r) r.lblNumber.Text & " " & r.lblStartTime.Text).ToList()
+        Using Restarted As New frmMain
+            Restarted.Show()
+            Assert.Equal(Shown, Restarted.scrTable.items.Cast(Of layItemNormal).Select(Function(r) r.lblNumber.Text & " " & r.lblStartTime.Text))
+        End Using
+    End Sub
+End Class
