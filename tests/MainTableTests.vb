@@ -11,6 +11,11 @@ Public Class MainTableTests
         TestApp.Init()
         Main = Global.C4Timekeeper.My.MyProject.Forms.frmMain
         If Not Main.Visible Then Main.Show()
+        ' A lock-out left by an earlier stop runs out first.
+        Dim Until As Date = Date.Now.AddSeconds(11)
+        While Main.delaytime.Enabled AndAlso Date.Now < Until
+            Application.DoEvents()
+        End While
         ' Each test starts on an empty table, emptied as the user does.
         If Main.scrTable.GetSize > 0 Then
             AnswerBox("", DialogResult.Yes)
