@@ -117,10 +117,11 @@ Public Class MainTableTests
     Public Sub NewStartRestoresTheRowsFromTheBackup()
         PressStop()
         PressStop()
-        Dim Shown = Rows.Select(Function(r) r.lblNumber.Text & " " & r.lblStartTime.Text).ToList()
+        Dim Stopped = Main.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.Number & " " & l.StopTime).ToList()
         Using Restarted As New frmMain
             Restarted.Show()
-            Assert.Equal(Shown, Restarted.scrTable.items.Cast(Of layItemNormal).Select(Function(r) r.lblNumber.Text & " " & r.lblStartTime.Text))
+            Assert.Equal(Stopped, Restarted.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.Number & " " & l.StopTime))
+            Assert.Equal({"1", "2"}, Restarted.scrTable.items.Cast(Of layItemNormal).Select(Function(r) r.lblNumber.Text))
         End Using
     End Sub
 End Class
