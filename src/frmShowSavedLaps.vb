@@ -172,7 +172,8 @@ Public Class frmShowSavedLaps
 
         Dim aryRows() As String = File.ReadAllLines(CType(clvStoredEmail.GetValue(clvStoredEmail.GetItemFromView(container)), FileInfo).FullName)
 
-        lstLoglineReturn.Clear()
+        ' A new list for each file: the form that opened the last one keeps it as its table.
+        lstLoglineReturn = New List(Of clsLogline)
 
         Dim log As clsLogline
         Dim aryCol() As String

@@ -111,6 +111,36 @@ Public Class MainTableTests
     End Sub
 
     ''' <summary>
+    ''' Opens, in the next list of saved files, the file whose name ends in Ending.
+    ''' </summary>
+    Private Shared Sub AnswerOpen(Ending As String)
+        WhenShown.Answer(Of frmShowSavedLaps)(Sub(f) Raise(f.clvStoredEmail.items.OfType(Of layItemSavedLap).Last(Function(r) r.lblFilename.Text.EndsWith(Ending)).lblOpen, "OnClick", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>
+    ''' Stops opened in the main window stay its rows when the start table opens a file after them.
+    ''' </summary>
+    <Fact>
+    Public Sub OpenedStopsStayWhenTheStartTableOpensAFile()
+        Dim Name As String = Path.Combine(myUserAppDataPath, PathLogFiles, Path.GetRandomFileName().Substring(0, 8))
+        Dim Header = Enumerable.Repeat(", ", 8)
+        File.WriteAllLines(Name & "_Stop.csv", Header.Concat({"N.,Stoptime", "1,10:00:00.00", "2,10:00:01.00"}))
+        File.WriteAllLines(Name & "_Start.csv", Header.Concat({"N.,Starttime", "1,10:00:00", "2,10:01:00", "3,10:02:00"}))
+        Dim Up As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+        AnswerOpen(Path.GetFileName(Name) & "_Stop")
+        Raise(Main.btnOpen.Button1, "OnMouseUp", Up)
+        Using Table As New frmStartTable
+            Table.Show()
+            AnswerOpen(Path.GetFileName(Name) & "_Start")
+            Raise(Table.btnOpen.Button1, "OnMouseUp", Up)
+            Assert.Equal(3, Table.scrTable.GetSize)
+        End Using
+        PressStop()
+        manager.SetString("lstPrecision", "1/100")
+        Assert.Equal({"1", "2", "3"}, Rows.Select(Function(r) r.lblNumber.Text))
+    End Sub
+
+    ''' <summary>
     ''' The rows stopped before come back when the program starts again on the same data folder.
     ''' </summary>
     <Fact>
