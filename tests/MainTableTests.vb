@@ -137,6 +137,8 @@ Public Class MainTableTests
         End Using
         PressStop()
         manager.SetString("lstPrecision", "1/100")
+        File.Delete(Name & "_Stop.csv")
+        File.Delete(Name & "_Start.csv")
         Assert.Equal({"1", "2", "3"}, Rows.Select(Function(r) r.lblNumber.Text))
     End Sub
 
