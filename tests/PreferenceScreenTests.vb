@@ -145,6 +145,10 @@ Public Class PreferenceScreenTests
         manager.SetString("delaytime", "0")
         Settings(Main, Sub(f)
                        End Sub)
+        ' The lock-out of the refused stop runs out before the next test stops.
+        While Main.delaytime.Enabled
+            Application.DoEvents()
+        End While
         Assert.Matches("^\d\d:\d\d:\d\d\.\d{3}$", Shown)
         Assert.Equal(Rows + 1, Main.scrTable.GetSize)
     End Sub
