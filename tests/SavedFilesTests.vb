@@ -1,35 +1,95 @@
 ''' <summary>
-''' Saved files through frmShowSavedLaps (mode 1, the Open button's list): open into the table,
-''' and the row menu's Edit, Send and Open with Excel.
+''' Saved files: frmMain saves its table as CSV (Save button), frmShowSavedLaps (mode 1, the Open
+''' button's list) opens them into the table, and the row menu's Edit, Send and Open with Excel.
 ''' </summary>
+<Collection("Forms")>
 Public Class SavedFilesTests
+    Implements IDisposable
     Private Const SmtpPort As Integer = 25025 ' as in App.config
     Private ReadOnly Folder As String
+    Private ReadOnly Main As frmMain
 
     Public Sub New()
         TestApp.Init()
         Folder = Path.Combine(Starter.myUserAppDataPath, Starter.PathLogFiles)
+        Main = Global.C4Timekeeper.My.MyProject.Forms.frmMain
+        If Not Main.Visible Then Main.Show()
     End Sub
 
     ''' <summary>
-    ''' Writes a file in the layout SaveLapAsCSVFile gives it: eight header lines padded to the
-    ''' table's columns, the column line, the rows. Returns the name the list shows.
+    ''' Leaves the main table empty and in normal mode for the next test.
     ''' </summary>
-    Private Function SaveFile(Kind As String, User As String, Pad As String, Columns As String, ParamArray Rows() As String) As String
-        Dim name As String = System.Guid.NewGuid.ToString("N").Substring(0, 8) & Kind
-        Dim lines As New List(Of String) From {
-            "=================================" & Pad,
-            language.Value("UserName") & " " & User & Pad,
-            language.Value("RaceName") & " " & If(User = "", "", "City Run") & Pad,
-            "---------------------------------" & Pad,
-            language.Value("Model") & " " & Environment.MachineName & Pad,
-            language.Value("Manufacturer") & " " & GetManufacturer() & Pad,
-            "MAC-Adress: " & MacAddress() & Pad,
-            "=================================" & Pad,
-            Columns}
-        lines.AddRange(Rows)
-        File.WriteAllLines(Path.Combine(Folder, name & ".csv"), lines)
-        Return name
+    Public Sub Dispose() Implements IDisposable.Dispose
+        GetType(frmMain).GetMethod("DeleteAll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
+    End Sub
+
+    Private Shared Sub Press(Button As clsButton)
+        Raise(Button.Button1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Saves the main table through its Save button with user and race set in the settings:
+    ''' "Save" (automatic name) when Name is empty, else "Save as" with Name typed in the InputBox;
+    ''' the "file saved" message is confirmed. Returns the name the list shows.
+    ''' </summary>
+    Private Function Save(User As String, Optional Name As String = "") As String
+        manager.SetString("txtName", User)
+        manager.SetString("txtRace", If(User = "", "", "City Run"))
+        Dim before = Directory.GetFiles(Folder)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.AcceptButton IsNot Nothing).ToArray()
+                                   Dim msg = TryCast(f, clsMsgBox)
+                                   If msg IsNot Nothing Then
+                                       If Name = "" Then msg.btnYes.PerformClick() Else msg.btnCancel.PerformClick()
+                                   Else
+                                       For Each box As TextBox In f.Controls.OfType(Of TextBox)()
+                                           box.Text = Name
+                                       Next
+                                       f.AcceptButton.PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Press(Main.btnSave)
+        t.Stop()
+        Return Path.GetFileNameWithoutExtension(Directory.GetFiles(Folder).Except(before).Single())
+    End Function
+
+    ''' <summary>
+    ''' Two stops in the main table, saved under a new name.
+    ''' </summary>
+    Private Function SaveStops(User As String) As String
+        Press(Main.btnStop)
+        Press(Main.btnStop)
+        Return Save(User, System.Guid.NewGuid.ToString("N").Substring(0, 8))
+    End Function
+
+    ''' <summary>
+    ''' Opens the file into the main table through its Open button (or the menu entry Menu), as a
+    ''' click on the row's folder icon in the list does.
+    ''' </summary>
+    Private Sub Open(Name As String, Optional Menu As String = Nothing)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim frm = Application.OpenForms.OfType(Of frmShowSavedLaps).FirstOrDefault(Function(f) f.Visible)
+                               If frm Is Nothing Then Return
+                               t.Stop()
+                               Raise(frm.clvStoredEmail.items.OfType(Of layItemSavedLap).First(Function(r) r.lblFilename.Text = Name).lblOpen, "OnClick", EventArgs.Empty)
+                           End Sub
+        t.Start()
+        If Menu Is Nothing Then Press(Main.btnOpen) Else CallByName(Main, Menu, CallType.Method)
+    End Sub
+
+    ''' <summary>
+    ''' What the main table shows: the label texts of each row, one line per row.
+    ''' </summary>
+    Private Function Shown() As String
+        Return String.Join(vbLf, Main.scrTable.items.Cast(Of Control).Select(Function(r) Texts(r)))
+    End Function
+
+    Private Shared Function Texts(c As Control) As String
+        Return String.Join("|", c.Controls.Cast(Of Control).Select(Function(x) x.Text & Texts(x)))
     End Function
 
     Private Function ShowList(Name As String, ByRef Row As layItemSavedLap) As frmShowSavedLaps
@@ -70,44 +130,64 @@ Public Class SavedFilesTests
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' Two stops saved with the automatic name: the header holds name, race, this machine's
+    ''' manufacturer and MAC address; opened again, the table shows the same rows.
+    ''' </summary>
     <Fact>
-    Public Sub OpensSavedStopFileIntoTable()
-        Dim name = SaveFile("_Stop", "Anna", ", ", "N.,Stoptime", "1,10:00:01.25", "2,10:00:05.50")
-        Dim row As layItemSavedLap = Nothing
-        Dim frm = ShowList(name, row)
+    Public Sub StopsSavedAndOpenedAgainShowTheSameRows()
+        Press(Main.btnStop)
+        Press(Main.btnStop)
+        Dim before = Shown()
 
-        Raise(row.lblOpen, "OnClick", EventArgs.Empty)
+        Dim name = Save("Anna")
+        Dim lines = File.ReadAllLines(Path.Combine(Folder, name & ".csv"))
+        Assert.Equal("", Shown())
+        Open(name)
 
-        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Assert.Matches("^\d{8}_\d{6}_Stop$", name)
+        Assert.Equal(language.Value("UserName") & " Anna, ", lines(1))
+        Assert.Equal(language.Value("RaceName") & " City Run, ", lines(2))
+        Assert.Equal(language.Value("Manufacturer") & " " & GetManufacturer() & ", ", lines(5))
+        Assert.Equal("MAC-Adress: " & MacAddress() & ", ", lines(6))
         Assert.True(IsStopmodusNormal)
-        Assert.Equal({"1", "2"}, frm.lstLoglineReturn.Select(Function(l) l.Number))
-        Assert.Equal({36001250L, 36005500L}, frm.lstLoglineReturn.Select(Function(l) l.StopTime))
-        Assert.Equal("1/100", manager.GetString("lstPrecision"))
+        Assert.Equal(before, Shown())
     End Sub
 
+    ''' <summary>
+    ''' Extra mode from a start list (written here, opened with the menu's Open extra start table)
+    ''' where user 1 drives two laps of one minute and user 2 one lap of two; the first and last
+    ''' rows get a stop. Saved as Rally_StopX and opened again, the table shows the same rows:
+    ''' laps, ideal times, stop times, differences.
+    ''' </summary>
     <Fact>
-    Public Sub OpensSavedExtraFileWithIdealTimesAndLaps()
-        ' User 1 drives two laps of one minute each, user 2 one lap.
-        Dim name = SaveFile("_StopX", "Anna", ", , , , , , ", "N.,Starttime,TargetTime,IdealTime,Stoptime,Difference,UserId",
-                            "1,10:00:00,00:01:00,10:01:00,10:01:02.50,00:00:02.50,1",
-                            "1,10:00:00,00:01:00,10:02:00,10:01:59.00,-00:00:01.00,1",
-                            "2,10:05:00,00:02:00,10:07:00,10:07:00.00,00:00:00.00,2")
-        Dim row As layItemSavedLap = Nothing
-        Dim frm = ShowList(name, row)
+    Public Sub ExtraTableSavedAndOpenedAgainShowsTheSameRows()
+        Dim list = System.Guid.NewGuid.ToString("N").Substring(0, 8) & "_StartX"
+        File.WriteAllLines(Path.Combine(Folder, list & ".csv"), Enumerable.Repeat("", 9).Concat({
+                           "1,10:00:00,00:01:00,00:00:00,00:00:00,00:00:00,1",
+                           "1,10:00:00,00:01:00,00:00:00,00:00:00,00:00:00,1",
+                           "2,10:05:00,00:02:00,00:00:00,00:00:00,00:00:00,2"}))
+        Open(list, "mnuStartTableExtraOpen_Click")
+        For Each i In {0, 2}
+            WhenShown.Click(CType(Main.scrTable.items(i), layItemExtra).imgActiv)
+            Press(Main.btnStop)
+        Next
+        Dim before = Shown()
 
-        Raise(row.lblOpen, "OnClick", EventArgs.Empty)
+        Dim name = Save("Anna", "Rally")
+        Open(name)
 
-        Dim rows = frm.lstLoglineReturn
+        Assert.Equal("Rally_StopX", name)
         Assert.False(IsStopmodusNormal)
-        Assert.Equal({36060000L, 36120000L, 36420000L}, rows.Select(Function(l) l.IdealTime))
-        Assert.Equal({2500L, -1000L, 0L}, rows.Select(Function(l) l.difference))
-        Assert.Equal({"1/2", "2/2", "1/1"}, rows.Select(Function(l) CStr(l.Sektor)))
-        Assert.Equal(2, rows(2).UserId)
+        Assert.Contains("2/2", before)
+        Assert.Contains("10:02:00", before)
+        Assert.Equal(before, Shown())
     End Sub
 
     <Fact>
     Public Sub EditsRaceDetailsInTheFile()
-        Dim name = SaveFile("_Stop", "", ", ", "N.,Stoptime", "1,10:00:01.25")
+        Dim name = SaveStops("")
+        Dim before = File.ReadAllLines(Path.Combine(Folder, name & ".csv"))
         Dim row As layItemSavedLap = Nothing
         Dim frm = ShowList(name, row)
         Answer(Function(f) TypeOf f Is frmracedetails,
@@ -125,13 +205,13 @@ Public Class SavedFilesTests
         Assert.Equal("Berta", data.txtUser)
         Assert.Equal("Hill Climb", data.txtRace)
         Assert.Equal("Name: Berta, ", data.FileList(1))
-        Assert.Equal("1,10:00:01.25", data.FileList(9))
+        Assert.Equal(before.Skip(3), data.FileList.Skip(3))
         frm.Close()
     End Sub
 
     <Fact>
     Public Sub SendsFileByMail()
-        Dim name = SaveFile("_Stop", "Anna", ", ", "N.,Stoptime", "1,10:00:01.25")
+        Dim name = SaveStops("Anna")
         Dim row As layItemSavedLap = Nothing
         Dim frm = ShowList(name, row)
         Dim listener As New TcpListener(IPAddress.Loopback, SmtpPort)
@@ -154,8 +234,8 @@ Public Class SavedFilesTests
     ''' </summary>
     <Fact>
     Public Sub SendRefusesIncompleteFileAndShowsFailure()
-        Dim incomplete = SaveFile("_Stop", "", ", ", "N.,Stoptime", "1,10:00:01.25")
-        Dim complete = SaveFile("_Stop", "Anna", ", ", "N.,Stoptime", "1,10:00:01.25")
+        Dim incomplete = SaveStops("")
+        Dim complete = SaveStops("Anna")
         Dim row As layItemSavedLap = Nothing
         Dim frm = ShowList(incomplete, row)
         Dim refused As Boolean, failed As Boolean
@@ -182,7 +262,8 @@ Public Class SavedFilesTests
 
     <Fact>
     Public Sub OpensFileWithExcel()
-        Dim name = SaveFile("_Stop", "Anna", ", ", "N.,Stoptime", "1,10:00:01.25")
+        Dim name = SaveStops("Anna")
+        Dim saved = File.ReadAllLines(Path.Combine(Folder, name & ".csv"))
         Dim row As layItemSavedLap = Nothing
         Dim frm = ShowList(name, row)
         Dim output As New StringWriter
@@ -198,7 +279,7 @@ Public Class SavedFilesTests
         Assert.Equal("=================================" & vbTab & " ", lines(1))
         Assert.Equal("Name:" & vbTab & " Anna", lines(2))
         Assert.Equal("N." & vbTab & "Stoptime", lines(9))
-        Assert.Equal("1" & vbTab & "10:00:01.25", lines(10))
+        Assert.Equal(saved(9).Replace(",", vbTab), lines(10))
         frm.Close()
     End Sub
 
