@@ -143,7 +143,8 @@ Public Class StartTableTests
             AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
             Press(Table.btnSave)
 
-            AnswerOpen("_StartX")
+            Dim Saved As String = New DirectoryInfo(Path.Combine(myUserAppDataPath, PathLogFiles)).GetFiles("*_StartX.csv").OrderBy(Function(f) f.LastWriteTimeUtc).Last.Name
+            AnswerOpen(Saved.Replace(".csv", ""))
             Press(Table.btnOpen)
             Assert.Equal("7", CType(Table.scrTable.items(0), layItemStartExtra).lblNumber.Text)
             Assert.Equal("7", CType(Table.scrTable.GetValue(0), clsLogline).Number)
