@@ -31,15 +31,6 @@ Public Class LicenseTests
         SynchronizationContext.SetSynchronizationContext(OldContext)
     End Sub
 
-    Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
-        Dim Until As Date = Date.Now.AddSeconds(Seconds)
-        While Not Condition() AndAlso Date.Now < Until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return Condition()
-    End Function
-
     ''' <summary>
     ''' The program's state as frmMain_Load leaves it, with the HTTP jobs finishing on this thread.
     ''' </summary>

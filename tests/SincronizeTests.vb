@@ -1,15 +1,6 @@
 Imports System.Threading
 
 Public Class SincronizeTests
-    Private Shared Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
-        Dim Until As Date = Date.Now.AddSeconds(Seconds)
-        While Not Condition() AndAlso Date.Now < Until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return Condition()
-    End Function
-
     ''' <summary>
     ''' True once the main window's clock shows the PC clock plus AheadMs.
     ''' </summary>

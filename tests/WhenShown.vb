@@ -19,6 +19,18 @@ Public Module WhenShown
         tmr.Start()
     End Sub
 
+    ''' <summary>
+    ''' Lets the message loop run until Condition holds or Seconds have passed; returns Condition.
+    ''' </summary>
+    Public Function WaitFor(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
+        Dim Until As Date = Date.Now.AddSeconds(Seconds)
+        While Not Condition() AndAlso Date.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return Condition()
+    End Function
+
     Public Sub Click(ctl As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
     End Sub
