@@ -1,5 +1,6 @@
 ''' <summary>
-''' The device menus of frmMain, called as its menu calls them (CallByName on the item's name).
+''' The device, Help and Impressum menus of frmMain, called as its menu calls them (CallByName on
+''' the item's name).
 ''' </summary>
 <Collection("Forms")>
 Public Class DeviceMenuTests
@@ -12,22 +13,30 @@ Public Class DeviceMenuTests
     End Sub
 
     ''' <summary>
-    ''' Sync mode GPS, menu BT GPS, OK in the device dialog: the receiver's clock runs 3 s ahead, so
-    ''' the main clock's offset lngTimer becomes about -3000.
+    ''' Sync mode GPS, menu BT GPS: Cancel in the device dialog connects nothing; after OK the
+    ''' receiver's clock runs 3 s ahead, so the main clock's offset lngTimer becomes about -3000.
     ''' </summary>
     <Fact>
     Public Sub BtGpsReceiverSetsTheClockOffset()
         Dim OldMode As String = manager.GetString("lstClockSynchModus")
         manager.SetString("lstClockSynchModus", "GPS")
         Environment.SetEnvironmentVariable("C4T_GPS_OFFSET_MS", "3000")
-        Dim Tmr As New Timer With {.Interval = 100}
-        AddHandler Tmr.Tick, Sub()
-                                 Dim Dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.AcceptButton IsNot Nothing)
-                                 If Dialog Is Nothing Then Return
-                                 Tmr.Stop()
-                                 Dialog.AcceptButton.PerformClick()
-                             End Sub
-        Tmr.Start()
+        ' The device dialog is the open form with an OK button.
+        Dim Answer = Sub(Result As DialogResult)
+                         Dim Tmr As New Timer With {.Interval = 100}
+                         AddHandler Tmr.Tick, Sub()
+                                                  Dim Dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.AcceptButton IsNot Nothing)
+                                                  If Dialog Is Nothing Then Return
+                                                  Tmr.Stop()
+                                                  Dialog.DialogResult = Result
+                                              End Sub
+                         Tmr.Start()
+                     End Sub
+        ' Cancel in the device dialog connects nothing.
+        Answer(DialogResult.Cancel)
+        CallByName(Main, "mnuBtDevice_Click", CallType.Method)
+        Dim Cancelled As Boolean = Main.BtGps.IsConnected
+        Answer(DialogResult.OK)
         CallByName(Main, "mnuBtDevice_Click", CallType.Method)
         Dim Until As Date = Date.Now.AddSeconds(5)
         While Math.Abs(lngTimer + 3000) > 200 AndAlso Date.Now < Until
@@ -38,6 +47,7 @@ Public Class DeviceMenuTests
         Environment.SetEnvironmentVariable("C4T_GPS_OFFSET_MS", Nothing)
         Dim Offset As Long = lngTimer
         lngTimer = 0
+        Assert.False(Cancelled)
         Assert.True(Main.BtGps.IsConnected)
         Assert.InRange(Offset, -3200L, -2800L)
     End Sub
@@ -56,5 +66,24 @@ Public Class DeviceMenuTests
         Dim Reader As clsAsynctext = GetType(clsFelUsb).GetField("_asynctext", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.Usb)
         Reader.UsbData(Encoding.ASCII.GetBytes("b" & vbLf))
         Assert.Equal(Rows + 1, Main.scrTable.GetSize)
+    End Sub
+
+    ''' <summary>
+    ''' Menu Help and Impressum show their page in a dialog with its title and Ok, and Ok closes it.
+    ''' (Mono's WebBrowser does not give the page back as DocumentText.)
+    ''' </summary>
+    <Fact>
+    Public Sub HelpAndImpressumShowTheirPageUntilOk()
+        Dim Seen As New List(Of String)
+        For Each Item As String In {"mnuHelp", "mnuImpressum"}
+            WhenShown.Answer(Of CustomDialog)(Sub(d)
+                                                  Seen.AddRange({d.Text, d.btnYes.Text, d.pnlViewHolder.Controls(0).GetType.Name})
+                                                  d.btnYes.PerformClick()
+                                                  Seen.Add(d.DialogResult.ToString())
+                                                  d.Close()
+                                              End Sub)
+            CallByName(Main, Item & "_Click", CallType.Method)
+        Next
+        Assert.Equal({language.Value("strHelp"), "Ok", "WebBrowser", "Yes", "Impressum", "Ok", "WebBrowser", "Yes"}, Seen)
     End Sub
 End Class

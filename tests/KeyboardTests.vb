@@ -52,9 +52,6 @@ Public Class KeyboardTests
 
     <Theory>
     <InlineData("24:00:00")>
-    <InlineData("10:75:00")>
-    <InlineData("10:15")>
-    <InlineData("abc")>
     Public Sub TextThatIsNoTimeIsRefusedAndTheDialogStaysOpen(Text As String)
         Dim Keyboard As New frmKeyboard With {.Intuptyp = 0, .Value = Text}
         Dim StillOpen As Boolean

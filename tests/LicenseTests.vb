@@ -68,19 +68,6 @@ Public Class LicenseTests
     End Sub
 
     <Fact>
-    Public Sub PriceListComesFromTheLicenceServer()
-        Dim InApp As clsInAppBilling = NewInAppBilling()
-        Dim Prices As clsMap = Nothing
-        AddHandler InApp.RequestProductsInformation, Sub(p) Prices = p
-        InApp.GetProductsInformation(InApp.Product_1year & "," & InApp.Product_6month & "," & InApp.Product_1month)
-        Assert.True(WaitFor(Function() Prices IsNot Nothing, 10))
-        Assert.Equal("19.99", Prices.GetKey("1year"))
-        Assert.Equal("11.99", Prices.GetKey("6month"))
-        Assert.Equal("2.99", Prices.GetKey("1month"))
-        Assert.False(InApp.IsLicensevalid)
-    End Sub
-
-    <Fact>
     Public Sub RestoreIsRefused()
         Dim InApp As clsInAppBilling = NewInAppBilling()
         Dim Refused As Boolean

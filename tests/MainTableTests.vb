@@ -5,6 +5,7 @@ Imports System.IO
 ''' icons, the toolbar's trash and the backup a new start reads.
 ''' </summary>
 Public Class MainTableTests
+    Implements IClassFixture(Of LicenseServerFixture)
     Private ReadOnly Main As frmMain
 
     Public Sub New()
@@ -155,5 +156,54 @@ Public Class MainTableTests
             Assert.Equal(Stopped, Restarted.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.Number & " " & l.StopTime))
             Assert.Equal({"1", "2"}, Restarted.scrTable.items.Cast(Of layItemNormal).Select(Function(r) r.lblNumber.Text))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Settings: Atomtime, with the time server at 127.0.0.1, where the test's SNTP responder runs
+    ''' 2 s ahead of the PC: the clock offset and the next stop follow it. Once the responder is gone,
+    ''' the next check gets no time and the offset is 0 again.
+    ''' </summary>
+    <Fact>
+    Public Sub AtomicTimeFromTheTimeServerCorrectsTheClock()
+        Dim OldServer As String = manager.GetString("lstTimeServer")
+        manager.SetString("lstTimeServer", "Loopback — 127.0.0.1")
+        Using Server As New UdpClient(New IPEndPoint(IPAddress.Loopback, 123))
+            Dim Responder As New Threading.Thread(
+                Sub()
+                    Try
+                        Do
+                            Dim Client As IPEndPoint = Nothing
+                            Dim Request() As Byte = Server.Receive(Client)
+                            Dim Reply(47) As Byte
+                            Reply(0) = &H24
+                            Reply(1) = 1
+                            Array.Copy(Request, 40, Reply, 24, 8)
+                            Dim Seconds As Double = (DateTime.UtcNow.AddSeconds(2) - New DateTime(1900, 1, 1)).TotalSeconds
+                            Dim Stamp() As Byte = BitConverter.GetBytes(CULng(Seconds * 4294967296.0))
+                            Array.Reverse(Stamp)
+                            Stamp.CopyTo(Reply, 32)
+                            Stamp.CopyTo(Reply, 40)
+                            Server.Send(Reply, 48, Client)
+                        Loop
+                    Catch ex As SocketException
+                    End Try
+                End Sub) With {.IsBackground = True}
+            Responder.Start()
+            WhenShown.Answer(Of InputComboBox)(Sub(f)
+                                                   f.cbx.SelectedItem = language.Value("Atomtime")
+                                                   f.btnOK.PerformClick()
+                                               End Sub)
+            PreferenceScreenTests.Settings(Main, Sub(f) WhenShown.Click(PreferenceScreenTests.Find(f, language.Value("prefClockSynchModus"))))
+            Assert.InRange(lngTimer, -2100L, -1900L)
+            PressStop()
+            Dim Stopped As Long = Main.scrTable.values.Cast(Of clsLogline).Last.StopTime
+            Assert.InRange(Stopped - Date.Now.Ticks \ TimeSpan.TicksPerMillisecond, 1800L, 2100L)
+        End Using
+        Dim Gone As Boolean = WaitFor(Function() lngTimer = 0, 10)
+        manager.SetString("lstClockSynchModus", language.Value("Manuell"))
+        manager.SetString("lstTimeServer", OldServer)
+        PreferenceScreenTests.Settings(Main, Sub(f)
+                                             End Sub)
+        Assert.True(Gone)
     End Sub
 End Class

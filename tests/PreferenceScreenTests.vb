@@ -18,7 +18,7 @@ Public Class PreferenceScreenTests
         Return lst
     End Function
 
-    Private Shared Function Find(frm As Form, Text As String) As Control
+    Friend Shared Function Find(frm As Form, Text As String) As Control
         Return AllControls(frm).Find(Function(c) c.Text = Text)
     End Function
 
@@ -106,7 +106,7 @@ Public Class PreferenceScreenTests
     ''' Opens the settings from frmMain's menu and leaves them by the back arrow; act runs on the
     ''' open screen first.
     ''' </summary>
-    Private Shared Sub Settings(Main As frmMain, act As Action(Of frmPreferenceScreen))
+    Friend Shared Sub Settings(Main As frmMain, act As Action(Of frmPreferenceScreen))
         WhenOpen(Of frmPreferenceScreen)(Sub(f)
                                              act(f)
                                              MouseUp(f.ToolBar1.lblUpIndicator)
