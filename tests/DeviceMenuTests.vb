@@ -69,11 +69,11 @@ Public Class DeviceMenuTests
     End Sub
 
     ''' <summary>
-    ''' Menu Help and Impressum show their page in a dialog with its title and Ok, and Ok closes it.
+    ''' Menu Help and Impressum open their page in a dialog with its title and Ok; Ok closes it.
     ''' (Mono's WebBrowser does not give the page back as DocumentText.)
     ''' </summary>
     <Fact>
-    Public Sub HelpAndImpressumShowTheirPageUntilOk()
+    Public Sub HelpAndImpressumOpenTheirDialogUntilOk()
         Dim Seen As New List(Of String)
         For Each Item As String In {"mnuHelp", "mnuImpressum"}
             WhenShown.Answer(Of CustomDialog)(Sub(d)
