@@ -80,6 +80,7 @@ Public Class DeviceMenuTests
                                                   Seen.AddRange({d.Text, d.btnYes.Text, d.pnlViewHolder.Controls(0).GetType.Name})
                                                   d.btnYes.PerformClick()
                                                   Seen.Add(d.DialogResult.ToString())
+                                                  ' Closes a dialog that Ok left open, so the test fails instead of hanging.
                                                   d.Close()
                                               End Sub)
             CallByName(Main, Item & "_Click", CallType.Method)
