@@ -28,6 +28,7 @@ Public Class SincronizeTests
 
         Dim shown As String = ""
         WhenShown.Answer(Of frmSincronize)(Sub(f)
+                                               WaitFor(Function() f.lblTime.Text.EndsWith(" 2 sec."), 2)
                                                shown = f.lblTime.Text
                                                f.btnReset.PerformClick()
                                                f.btnOK.PerformClick()
