@@ -154,9 +154,11 @@ Public Class StartTableTests
     ''' <summary>
     ''' Writes an extra start list for number 5 that started two minutes ago with laps of one and two
     ''' minutes, opens it through the main window's menu and returns its rows: the first lap's ideal
-    ''' time is a minute ago, the second's a minute ahead.
+    ''' time is a minute ago, the second's a minute ahead. The program keeps times of day, so within
+    ''' three minutes of midnight it first waits until all these times fall on one day.
     ''' </summary>
     Private Shared Function OpenExtraListInMain(Main As frmMain, ByRef Start As Long) As List(Of layItemExtra)
+        WaitFor(Function() Math.Abs(B4xDatetimeNow() - GetTicksToDay() - B4xTicksPerDay() \ 2) < B4xTicksPerDay() \ 2 - 185000, 380)
         Start = ((B4xDatetimeNow() - GetTicksToDay()) \ 1000) * 1000 - 120000
         Dim Name As String = "00000000_" & Path.GetRandomFileName().Substring(0, 6) & "_StartX"
         File.WriteAllLines(Path.Combine(myUserAppDataPath, PathLogFiles, Name & ".csv"), Enumerable.Repeat(", , , , , , ", 8).Concat({
