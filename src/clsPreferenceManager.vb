@@ -1,7 +1,8 @@
 Imports System.Data.SQLite
 ''' <summary>
 ''' Key/value settings store in DirData\SubDir\pm.dat with one table, main(key, value). Every read
-''' and write goes through the single shared connection and command held in these fields.
+''' and write goes through the single shared connection and command held in these fields, one
+''' thread at a time (the GPS receivers read settings from their own threads).
 ''' </summary>
 Public Class clsPreferenceManager
     Private con As New SQLiteConnection
@@ -53,15 +54,17 @@ Public Class clsPreferenceManager
     Public Function GetAll() As List(Of String)
         Dim lst1 As New List(Of String)
 
-        cmd = con.CreateCommand
-        cmd.CommandText = "SELECT key FROM main"
-        reader = cmd.ExecuteReader()
+        SyncLock con
+            cmd = con.CreateCommand
+            cmd.CommandText = "SELECT key FROM main"
+            reader = cmd.ExecuteReader()
 
-        Do While reader.Read
-            lst1.Add(CStr(reader("key")))
-        Loop
+            Do While reader.Read
+                lst1.Add(CStr(reader("key")))
+            Loop
 
-        reader.Close()
+            reader.Close()
+        End SyncLock
 
         Return lst1
     End Function
@@ -114,45 +117,51 @@ Public Class clsPreferenceManager
     ''' A query error also yields False, so the Set methods then try an insert.
     ''' </summary>
     Public Function Get_Key(key As String) As Boolean
-        Try
-            cmd.CommandText = "SELECT key FROM main WHERE key=@key"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@key", key)
-            Return CStr(cmd.ExecuteScalar) <> Nothing
-        Catch ex As Exception
-            Return False
-        End Try
+        SyncLock con
+            Try
+                cmd.CommandText = "SELECT key FROM main WHERE key=@key"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@key", key)
+                Return CStr(cmd.ExecuteScalar) <> Nothing
+            Catch ex As Exception
+                Return False
+            End Try
+        End SyncLock
     End Function
     Public Function Get_Value(key As String) As String
-        Try
-            cmd.CommandText = "SELECT Value FROM main WHERE key=@key"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@key", key)
-            Dim strReturn As String = CStr(cmd.ExecuteScalar)
+        SyncLock con
+            Try
+                cmd.CommandText = "SELECT Value FROM main WHERE key=@key"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@key", key)
+                Dim strReturn As String = CStr(cmd.ExecuteScalar)
 
-            If strReturn = Nothing Then strReturn = ""
+                If strReturn = Nothing Then strReturn = ""
 
-            Return strReturn
-        Catch ex As Exception
-            Return ""
-        End Try
+                Return strReturn
+            Catch ex As Exception
+                Return ""
+            End Try
+        End SyncLock
     End Function
     Public Function Get_Boolean(key As String) As Boolean
-        Try
-            cmd.CommandText = "SELECT Value FROM main WHERE key=@key"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@key", key)
-            Dim strReturn As String = CStr(cmd.ExecuteScalar)
+        SyncLock con
+            Try
+                cmd.CommandText = "SELECT Value FROM main WHERE key=@key"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@key", key)
+                Dim strReturn As String = CStr(cmd.ExecuteScalar)
 
-            ' A missing, NULL or empty value counts as False. Text that CBool cannot parse throws,
-            ' is caught and also gives False.
-            If strReturn = Nothing Then strReturn = CStr(False)
+                ' A missing, NULL or empty value counts as False. Text that CBool cannot parse throws,
+                ' is caught and also gives False.
+                If strReturn = Nothing Then strReturn = CStr(False)
 
-            Return CBool(strReturn)
+                Return CBool(strReturn)
 
-        Catch ex As Exception
-            Return False
-        End Try
+            Catch ex As Exception
+                Return False
+            End Try
+        End SyncLock
 
 
     End Function
@@ -162,19 +171,21 @@ Public Class clsPreferenceManager
     ''' </summary>
     Public Function Add_Key(key As String, Value As String) As Integer
 
-        Try
+        SyncLock con
+            Try
 
-            cmd.CommandText = "insert into main (key, value) values (@key, @value)"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@key", key)
-            cmd.Parameters.AddWithValue("@value", Value)
-            cmd.ExecuteNonQuery()
+                cmd.CommandText = "insert into main (key, value) values (@key, @value)"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@key", key)
+                cmd.Parameters.AddWithValue("@value", Value)
+                cmd.ExecuteNonQuery()
 
-            Return 0 ' ok
+                Return 0 ' ok
 
-        Catch ex As Exception
-            Return -1 'error
-        End Try
+            Catch ex As Exception
+                Return -1 'error
+            End Try
+        End SyncLock
 
     End Function
     ''' <summary>
@@ -183,19 +194,21 @@ Public Class clsPreferenceManager
     ''' </summary>
     Public Function Update_Key(key As String, Value As String) As Integer
 
-        Try
+        SyncLock con
+            Try
 
-            cmd.CommandText = "UPDATE main SET Value=@value WHERE key=@key"
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@value", Value)
-            cmd.Parameters.AddWithValue("@key", key)
+                cmd.CommandText = "UPDATE main SET Value=@value WHERE key=@key"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@value", Value)
+                cmd.Parameters.AddWithValue("@key", key)
 
-            Return cmd.ExecuteNonQuery
+                Return cmd.ExecuteNonQuery
 
-        Catch ex As Exception
+            Catch ex As Exception
 
-            Return -1 'error
-        End Try
+                Return -1 'error
+            End Try
+        End SyncLock
 
     End Function
 
