@@ -33,7 +33,6 @@ Public Module Starter
     Public Support As String = "support@c4timekeeper.example"
     Public Homepage As String = "www.c4timekeeper.example"
     Public PackageName As String = "C4Timekeeper"
-    Public vorZeichen As String = ""
     Public bluetooth As clsBlueGps
 
     ''' <summary>

@@ -96,6 +96,9 @@ Public Class frmMain
 
     Private Sub frmMain_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Call InitStarter()
+        ' The device and sync objects are made on the first resize only, so a later resize keeps
+        ' their connections and the running sync.
+        If Usb IsNot Nothing Then Exit Sub
         Atomtime = New clsAtomtime
         Gps = New clsGps
         Usb = New clsFelUsb
@@ -141,8 +144,8 @@ Public Class frmMain
             myFilename = InputBox(language.Value("strInputFileName"),
                                   language.Value("SaveAs"))
             ' InputBox returns "" on cancel, and SaveLapAsCSVFile then falls back to the timestamp
-            ' name. Slashes are replaced because they would be read as folders.
-            Call SaveLapAsCSVFile(myFilename.Replace("/", "_").Trim)
+            ' name. Slashes and backslashes are replaced because they would be read as folders.
+            Call SaveLapAsCSVFile(myFilename.Replace("/", "_").Replace("\", "_").Trim)
         End If
     End Sub
 
@@ -383,6 +386,7 @@ Public Class frmMain
         If NewUserNr.Trim.Length <> 0 Then
             layItem.lblNumber.Text = NewUserNr.Trim
             CType(scrTable.GetValue(scrTable.GetItemFromView(layItem)), clsLogline).Number = NewUserNr.Trim
+            Call CreateUpdateBackup()
         End If
     End Sub
 
@@ -414,6 +418,7 @@ Public Class frmMain
                     End If
                 Next
             End If
+            Call CreateUpdateBackup()
         End If
     End Sub
 
@@ -894,6 +899,8 @@ Public Class frmMain
             MsgBox(language.Value("strFileSaved"), MsgBoxStyle.Information)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+            ' A failed save keeps the list, the table and the backup.
+            Exit Sub
         End Try
 
         ' Saving ends the session: the list, the table and the backup are cleared.

@@ -321,6 +321,8 @@ Public Class frmShowSavedLaps
         Dim container As layItemSavedLap = CType(TryCast(sender, ContextMenuStrip).Tag, layItemSavedLap)
         Dim strMethode = e.ClickedItem.Name
         cxtMenu.Close()
+        ' The bold title and the separators have no handler and do nothing.
+        If TypeOf e.ClickedItem IsNot ToolStripMenuItem Then Exit Sub
         ' Each menu item's Name plus "_Clicked" must match a Public Sub on this form that takes
         ' one layItemSavedLap, because the handler is found by name at run time. Renaming an item
         ' or its method breaks the link without a compile error.

@@ -77,5 +77,6 @@ Public Class frmSincronize
     e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
     e.Graphics.InterpolationMode = InterpolationMode.HighQualityBicubic
     e.Graphics.DrawEllipse(pen, 0, 0, btn.Width - pen.Width, btn.Height - pen.Width)
+    pen.Dispose()
   End Sub
 End Class

@@ -102,8 +102,8 @@ Public Class frmStartTable
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         If scrTable.GetSize > 0 Then
             If MsgBox(language.Value("SaveData2"), vbYesNo + vbMsgBoxSetForeground, language.Value("SaveData")) = vbYes Then
-                Call SaveLapAsCSVFile()
-                DeleteAll()
+                ' A failed save keeps the entries and the backup.
+                If SaveLapAsCSVFile() Then DeleteAll()
             End If
         End If
     End Sub
@@ -115,6 +115,7 @@ Public Class frmStartTable
         If input.Trim.Length <> 0 Then
             layitem.lblNumber.Text = input.Trim
             CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).Number = input.Trim
+            CreateUpdateBackup()
         End If
 
     End Sub
@@ -146,6 +147,7 @@ Public Class frmStartTable
                 Next
 
             End If
+            CreateUpdateBackup()
 
         End If
 
@@ -192,12 +194,11 @@ Public Class frmStartTable
         End If
 
         If lstLogStartTable.Count = 0 Then
-            ' The first start time is the current time cut down to the whole minute, in
-            ' milliseconds, plus one interval. A tick is 100 ns, so 60 * 1000 * 10000 ticks make
-            ' one minute. At 10:15:42 this gives 10:16:00 with 60 s, or 10:15:30 with 30 s, which
-            ' is already past.
-            StarttimeTick = Date.Now.Ticks \ (60 * 1000 * 10000)
-            StarttimeTick = StarttimeTick * 60 * 1000 + AddSeconds
+            ' The first start time is the current time cut down to the whole interval, in
+            ' milliseconds, plus one interval. A tick is 100 ns, so AddSeconds * 10000 ticks make
+            ' one interval. At 10:15:42 this gives 10:16:00 with 60 s or with 30 s.
+            StarttimeTick = Date.Now.Ticks \ (AddSeconds * 10000)
+            StarttimeTick = StarttimeTick * AddSeconds + AddSeconds
         Else
             ' Every later starter follows the last entry's start time, not the clock. Editing the
             ' last start time therefore moves all starters added after it.
@@ -213,7 +214,9 @@ Public Class frmStartTable
             Exit Sub
         End If
 
-        Logline.Number = lstLogStartTable.Count + 1
+        ' One above the highest number in the list, so a number freed by a delete is not given
+        ' twice.
+        Logline.Number = lstLogStartTable.Select(Function(l) Val(l.Number)).DefaultIfEmpty(0).Max() + 1
         Logline.StartTime = StarttimeTick
         Logline.color = Color.White
 
@@ -260,7 +263,7 @@ Public Class frmStartTable
     Private Sub rbtn60_CheckedChanged(sender As Object, e As EventArgs) Handles rbtn60.CheckedChanged
         manager.SetString("rbtnStartinterval", "60")
     End Sub
-    Private Sub SaveLapAsCSVFile()
+    Private Function SaveLapAsCSVFile() As Boolean
         Dim csvLines As New List(Of String)
         ' The name is exact to the second, so two saves within one second write to the same file.
         Dim strFileName As String = Date.Now.ToString("yyyyMMdd_HHmmss") & "_" & "Start"
@@ -291,10 +294,10 @@ Public Class frmStartTable
             MsgBox(language.Value("strFileSaved"), vbOKOnly + vbInformation)
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical)
-            Exit Sub
+            Return False
         End Try
-
-    End Sub
+        Return True
+    End Function
 
     Private Sub lblStartTime_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim lbl As Label = CType(sender, Label)
@@ -307,6 +310,7 @@ Public Class frmStartTable
         If result = DialogResult.OK Then
             Logline.StartTime = Keyboard.Value
             lbl.Text = getConvertTickTo_HHmmss(Keyboard.Value)
+            CreateUpdateBackup()
         End If
     End Sub
 

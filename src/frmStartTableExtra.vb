@@ -171,8 +171,8 @@ Public Class frmStartTableExtra
 
         If scrTable.GetSize > 0 Then
             If MsgBox(language.Value("SaveData2"), vbMsgBoxSetForeground + vbYesNo, language.Value("SaveData")) = vbYes Then
-                SaveLapAsCSVFile()
-                DeleteAll()
+                ' A failed save keeps the rows and the backup.
+                If SaveLapAsCSVFile() Then DeleteAll()
             End If
         End If
 
@@ -184,11 +184,17 @@ Public Class frmStartTableExtra
 
         Dim UsernameGerman As String = language.Value("UserNumber")
         Dim sNrNeu As String = InputBox(UsernameGerman, language.Value("EditChange"), style.lblNumber.Text)
-        ' Blank input, including Cancel, keeps the number. The label and the row's Number change
-        ' together, so the saved file keeps the new number.
+        ' Blank input, including Cancel, keeps the number. The labels and the Number of every row of
+        ' this user change together, so the backup and the saved file keep the new number.
         If sNrNeu.Trim.Length <> 0 Then
-            style.lblNumber.Text = sNrNeu.Trim
-            CType(scrTable.GetValue(scrTable.GetItemFromView(style)), clsLogline).Number = sNrNeu.Trim
+            Dim UserId As Integer = CType(scrTable.GetValue(scrTable.GetItemFromView(style)), clsLogline).UserId
+            For i As Integer = 0 To scrTable.GetSize - 1
+                If CType(scrTable.GetValue(i), clsLogline).UserId = UserId Then
+                    CType(scrTable.items(i), layItemStartExtra).lblNumber.Text = sNrNeu.Trim
+                    CType(scrTable.GetValue(i), clsLogline).Number = sNrNeu.Trim
+                End If
+            Next
+            CreateUpdateBackup()
         End If
 
     End Sub
@@ -281,11 +287,11 @@ Public Class frmStartTableExtra
         Dim StartInterval As Long = NextInterval()
 
         If lstLogStartTableExtra.Count = 0 Then
-            ' Whole minutes since the DateTime epoch. 10000 ticks make one millisecond.
-            lngTimerRun = (Date.Now.Ticks \ (10000 * 1000 * 60))
-            ' Converts back to milliseconds on the minute, then adds one interval. Example: at
-            ' 10:15:42 with 30 s, the first row starts at 10:15:30.
-            lngTimerRun = (lngTimerRun * 60 * 1000) + StartInterval
+            ' Whole intervals since the DateTime epoch. 10000 ticks make one millisecond.
+            lngTimerRun = (Date.Now.Ticks \ (10000 * StartInterval))
+            ' Converts back to milliseconds on the interval, then adds one interval. Example: at
+            ' 10:15:42 with 30 s, the first row starts at 10:16:00.
+            lngTimerRun = (lngTimerRun * StartInterval) + StartInterval
         Else
 
             ' Later rows follow the last row by one interval. For an added time row this value is
@@ -372,11 +378,11 @@ Public Class frmStartTableExtra
 
             Next
 
-            ' Adding, deleting and duplicating all end here, so the backup file and IsFileChanged
-            ' follow those changes. When the table is empty, neither is touched.
-            CreateUpdateBackup()
-
         End If
+
+        ' Adding, deleting and duplicating all end here, so the backup file and IsFileChanged
+        ' follow those changes, also when the last row was deleted.
+        CreateUpdateBackup()
 
     End Sub
 
@@ -467,7 +473,7 @@ Public Class frmStartTableExtra
 
     End Function
 
-    Private Sub SaveLapAsCSVFile()
+    Private Function SaveLapAsCSVFile() As Boolean
 
         Dim StrArrLog As New List(Of String)
 
@@ -507,9 +513,11 @@ Public Class frmStartTableExtra
             MsgBox(language.Value("strFileSaved"), MsgBoxStyle.Information)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return False
         End Try
+        Return True
 
-    End Sub
+    End Function
 
     Private Sub btnStartTime_Click(sender As Object, e As EventArgs)
 
@@ -541,8 +549,7 @@ Public Class frmStartTableExtra
 
                 Case 0
 
-                    ' A new start time here does not recompute IdealTime or later rows, and it
-                    ' does not refresh the backup.
+                    ' A new start time here does not recompute IdealTime or later rows.
                     LastStartTime = Keyboard.Value
 
                     Logline.StartTime = Keyboard.Value
@@ -571,6 +578,7 @@ Public Class frmStartTableExtra
                     Label.Text = getConvertTickTo_HHmmss(LastStartTime)
 
             End Select
+            CreateUpdateBackup()
 
         End If
 

@@ -74,7 +74,9 @@ Module mAllg
         ' "3F0A1-9C2E4-0B7D5-A1163".
         Dim arr() As Integer = {5, 5, 5, 5}
         Dim result As String = ""
-        Dim rnd As New Random
+        ' One generator for all calls: a new time-seeded one per call gives the same id twice
+        ' within one clock tick.
+        Static rnd As New Random
         Dim i, ii As Integer
         Dim j As Integer
 
@@ -156,7 +158,7 @@ Module mAllg
         Dim tmpTime As Long = Math.Abs(t)
 
         ' Hundredths within the second: 1234 ms gives "23".
-        zs = Math.Truncate(t / 10) Mod 100
+        zs = Math.Truncate(tmpTime / 10) Mod 100
         getConvertTickTo_zs = zs.ToString("00")
     End Function
 
@@ -201,26 +203,28 @@ Module mAllg
 
     Public Function getConvertTickTo_mmss(time As Long) As String
         Dim min, sek As Integer
+        Dim vorZeichen As String = ""
         Dim tmpTime As Long = Math.Abs(time)
 
-        If time < 0 Then Starter.vorZeichen = "-"
+        If time < 0 Then vorZeichen = "-"
 
         ' Minutes wrap at 60, so 61 minutes 5 seconds (3665000) gives "01:05".
         sek = Math.Truncate(tmpTime / 1000) Mod 60
         min = Math.Truncate(tmpTime / 60000) Mod 60
-        Return Starter.vorZeichen & min.ToString("00") & ":" & sek.ToString("00")
+        Return vorZeichen & min.ToString("00") & ":" & sek.ToString("00")
 
     End Function
     ' 59.99
     Public Function getConvertTickTo_mssz(time As Long) As String
         Dim min, sek, zs As Integer
+        Dim vorZeichen As String = ""
         Dim tmpTime As Long = Math.Abs(time)
 
-        If time < 0 Then Starter.vorZeichen = "-"
+        If time < 0 Then vorZeichen = "-"
         zs = Math.Truncate(tmpTime / 10) Mod 100
         sek = Math.Truncate(tmpTime / 1000) Mod 60
         min = Math.Truncate(tmpTime / 60000) Mod 60
-        Return Starter.vorZeichen & min.ToString("00") & ":" & sek.ToString("00") & "." & zs.ToString("0")
+        Return vorZeichen & min.ToString("00") & ":" & sek.ToString("00") & "." & zs.ToString("00")
 
     End Function
 
@@ -393,9 +397,11 @@ Module mAllg
 
             If (s.Width >= Width) Or (s.Height > Height) Then
                 btn.Font = New Font(btn.Font.FontFamily, dt - 2)
+                g.Dispose()
                 Return
             End If
         End While
+        g.Dispose()
     End Sub
 
     Public Function Text2Bitmap(Text As String, Font As Drawing.Font, ForeColor As Color, BackColor As Color, Padding As Integer) As Image
@@ -406,10 +412,10 @@ Module mAllg
         Dim BitMapHeight As Integer = sizeDiscovery.Height + (Padding * 2)
         Dim Bmp As New Drawing.Bitmap(BitMapWidth, BitMapHeight)
 
-        Using g As Graphics = Drawing.Graphics.FromImage(Bmp)
-            g.FillRectangle(New SolidBrush(BackColor), 0, 0, BitMapWidth, BitMapHeight)
+        Using g As Graphics = Drawing.Graphics.FromImage(Bmp), BackBrush As New SolidBrush(BackColor), ForeBrush As New SolidBrush(ForeColor)
+            g.FillRectangle(BackBrush, 0, 0, BitMapWidth, BitMapHeight)
 
-            g.DrawString(Text, Font, New SolidBrush(ForeColor), Padding, Padding)
+            g.DrawString(Text, Font, ForeBrush, Padding, Padding)
         End Using
         Return Bmp
     End Function
@@ -437,8 +443,11 @@ Module mAllg
         Dim mySerializer As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(GetType(List(Of clsLogline)))
 
         list = New List(Of clsLogline)
-        list = CType(mySerializer.Deserialize(myFileStream), List(Of clsLogline))
-        myFileStream.Close()
+        Try
+            list = CType(mySerializer.Deserialize(myFileStream), List(Of clsLogline))
+        Finally
+            myFileStream.Close()
+        End Try
 
         Return list
     End Function

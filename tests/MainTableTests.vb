@@ -86,14 +86,18 @@ Public Class MainTableTests
         For i As Integer = 1 To 4
             PressStop()
         Next
+        ' The backup a new start reads follows every edit and delete.
+        Dim Backup = Function() OpenBackupFile(BackupFile).Select(Function(l) l.Number)
         AnswerBox("42", DialogResult.OK)
         Raise(Rows(0).lblEdit, "OnClick", EventArgs.Empty)
         Assert.Equal("42", Rows(0).lblNumber.Text)
         Assert.Equal("42", CType(Main.scrTable.GetValue(0), clsLogline).Number)
+        Assert.Equal({"42", "2", "3", "4"}, Backup())
 
         AnswerBox("", DialogResult.Yes)
         Raise(Rows(1).lblDelete, "OnClick", EventArgs.Empty)
         Assert.Equal({"42", "3", "4"}, Rows.Select(Function(r) r.lblNumber.Text))
+        Assert.Equal({"42", "3", "4"}, Backup())
 
         ' Rows 3 and 4 are marked by double-click; deleting one of them deletes both.
         Dim DoubleClick As New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)
@@ -103,6 +107,7 @@ Public Class MainTableTests
         AnswerBox("", DialogResult.Yes)
         Raise(Rows(1).lblDelete, "OnClick", EventArgs.Empty)
         Assert.Equal({"42"}, Rows.Select(Function(r) r.lblNumber.Text))
+        Assert.Equal({"42"}, Backup())
 
         Dim Trash As Label = Main.ToolBar1.pnlButton.Controls.OfType(Of Label).Single(Function(l) CStr(l.Tag) = "mnuDeleteAll")
         AnswerBox("", DialogResult.Yes)
@@ -195,6 +200,9 @@ Public Class MainTableTests
                                                End Sub)
             PreferenceScreenTests.Settings(Main, Sub(f) WhenShown.Click(PreferenceScreenTests.Find(f, language.Value("prefClockSynchModus"))))
             Assert.InRange(lngTimer, -2100L, -1900L)
+            ' Resizing the window keeps the running sync.
+            Main.Width += 1
+            Main.Width -= 1
             PressStop()
             Dim Stopped As Long = Main.scrTable.values.Cast(Of clsLogline).Last.StopTime
             Assert.InRange(Stopped - Date.Now.Ticks \ TimeSpan.TicksPerMillisecond, 1800L, 2100L)

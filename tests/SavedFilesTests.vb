@@ -174,22 +174,45 @@ Public Class SavedFilesTests
         Next
         Dim before = Shown()
 
-        Dim name = Save("Anna", "Rally")
+        Dim name = Save("Anna", "Rally\1")
         Open(name)
 
-        Assert.Equal("Rally_StopX", name)
+        Assert.Equal("Rally_1_StopX", name)
         Assert.False(IsStopmodusNormal)
         Assert.Contains("2/2", before)
         Assert.Contains("10:02:00", before)
         Assert.Equal(before, Shown())
     End Sub
 
+    ''' <summary>
+    ''' A save that cannot be written (here the log folder is gone) shows the error and keeps the
+    ''' rows.
+    ''' </summary>
+    <Fact>
+    Public Sub FailedSaveKeepsTheRows()
+        Press(Main.btnStop)
+        Dim before = Shown()
+        Directory.Move(Folder, Folder & "-away")
+        Try
+            Answer(Function(f) TypeOf f Is clsMsgBox, Sub(f) CType(f, clsMsgBox).btnYes.PerformClick())
+            Answer(Function(f) f.Visible AndAlso f.GetType.Assembly Is GetType(Form).Assembly, Sub(f) f.Close())
+            Press(Main.btnSave)
+        Finally
+            Directory.Move(Folder & "-away", Folder)
+        End Try
+        Assert.Equal(before, Shown())
+    End Sub
+
+    ''' <summary>
+    ''' The row menu's bold title does nothing; Edit writes the new details into the file.
+    ''' </summary>
     <Fact>
     Public Sub EditsRaceDetailsInTheFile()
         Dim name = SaveStops("")
         Dim before = File.ReadAllLines(Path.Combine(Folder, name & ".csv"))
         Dim row As layItemSavedLap = Nothing
         Dim frm = ShowList(name, row)
+        ClickMenu(frm, row, "Title")
         Answer(Function(f) TypeOf f Is frmracedetails,
                Sub(f)
                    Dim details = CType(f, frmracedetails)

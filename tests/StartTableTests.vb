@@ -88,6 +88,15 @@ Public Class StartTableTests
         End Using
     End Sub
 
+    Private Shared ReadOnly Property Backup As List(Of clsLogline)
+        Get
+            Return OpenBackupFile(Path.Combine(myUserAppDataPath, BackupPath, "BackupStartTable.tmp"))
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The backup follows the edited target times, and is emptied when the user's rows are deleted.
+    ''' </summary>
     <Fact>
     Public Sub TargetTimeFromStartSubtractsTheUsersEarlierTargets()
         Using Table As New frmStartTableExtra
@@ -103,9 +112,19 @@ Public Class StartTableTests
             Assert.Equal("00:02:00", First.btnTargetTime.Text)
             Assert.Equal("00:03:00", Second.btnTargetTime.Text)
             Assert.Equal(180000L, CType(Table.scrTable.GetValue(1), clsLogline).TargetTime)
+            Assert.Equal({120000L, 180000L}, Backup.Select(Function(l) l.TargetTime))
+
+            AnswerBoxes("", DialogResult.Yes)
+            ClickMenu(Table.cxtMenu, First.lblMenu, "mnuDeleteUser")
+            Assert.Equal(0, Table.scrTable.GetSize)
+            Assert.Empty(Backup)
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Starters 1 to 3; 2 is deleted, a new starter gets 4 and 3 becomes 17, each in the backup too. A
+    ''' save that cannot be written (the log folder is gone) keeps them; saved, they open again.
+    ''' </summary>
     <Fact>
     Public Sub StartTableSavedWithAnEditedNumberOpensAgain()
         Using Table As New frmStartTable
@@ -117,9 +136,22 @@ Public Class StartTableTests
             Dim Starts = Table.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.StartTime).ToList()
             Assert.Equal({60000L, 60000L}, {Starts(1) - Starts(0), Starts(2) - Starts(1)})
             AnswerBoxes("", DialogResult.Yes)
-            Raise(CType(Table.scrTable.items(0), layItemNormal).lblDelete, "OnClick", EventArgs.Empty)
+            Raise(CType(Table.scrTable.items(1), layItemNormal).lblDelete, "OnClick", EventArgs.Empty)
+            Assert.Equal({"1", "3"}, Backup.Select(Function(l) l.Number))
+            Press(Table.btnStop)
             AnswerBoxes("17", DialogResult.OK)
             Raise(CType(Table.scrTable.items(1), layItemNormal).lblEdit, "OnClick", EventArgs.Empty)
+            Assert.Equal({"1", "17", "4"}, Backup.Select(Function(l) l.Number))
+
+            Dim Logfiles As String = Path.Combine(myUserAppDataPath, PathLogFiles)
+            Directory.Move(Logfiles, Logfiles & "-away")
+            Try
+                AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
+                Press(Table.btnSave)
+            Finally
+                Directory.Move(Logfiles & "-away", Logfiles)
+            End Try
+            Assert.Equal(3, Table.scrTable.GetSize)
             AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
             Press(Table.btnSave)
             Assert.Equal(0, Table.scrTable.GetSize)
@@ -127,9 +159,9 @@ Public Class StartTableTests
             AnswerOpen("_Start")
             Press(Table.btnOpen)
             Dim Rows = Table.scrTable.values.Cast(Of clsLogline)
-            Assert.Equal({"2", "17"}, Rows.Select(Function(l) CStr(l.Number)))
+            Assert.Equal({"1", "17", "4"}, Rows.Select(Function(l) CStr(l.Number)))
             ' A new starter's time counts from year 1, an opened one from midnight: the same time of day.
-            Assert.Equal(Starts.Skip(1).Select(Function(t) t Mod B4xTicksPerDay()), Rows.Select(Function(l) l.StartTime))
+            Assert.Equal({Starts(0), Starts(2), Starts(2) + 60000}.Select(Function(t) t Mod B4xTicksPerDay()), Rows.Select(Function(l) l.StartTime))
         End Using
     End Sub
 
@@ -138,6 +170,7 @@ Public Class StartTableTests
         Using Table As New frmStartTableExtra
             Table.Show()
             Press(Table.btnAddUser)
+            Press(Table.btnAddTime)
             AnswerBoxes("7", DialogResult.OK)
             ClickMenu(Table.cxtMenu, CType(Table.scrTable.items(0), layItemStartExtra).lblMenu, "mnuRenameUser")
             AnswerBoxes("", DialogResult.Yes, DialogResult.OK)
@@ -146,8 +179,9 @@ Public Class StartTableTests
             Dim Saved As String = New DirectoryInfo(Path.Combine(myUserAppDataPath, PathLogFiles)).GetFiles("*_StartX.csv").OrderBy(Function(f) f.LastWriteTimeUtc).Last.Name
             AnswerOpen(Saved.Replace(".csv", ""))
             Press(Table.btnOpen)
-            Assert.Equal("7", CType(Table.scrTable.items(0), layItemStartExtra).lblNumber.Text)
-            Assert.Equal("7", CType(Table.scrTable.GetValue(0), clsLogline).Number)
+            ' Both rows of the user carry the new number.
+            Assert.Equal({"7", "7"}, Table.scrTable.items.Cast(Of layItemStartExtra).Select(Function(r) r.lblNumber.Text))
+            Assert.Equal({"7", "7"}, Table.scrTable.values.Cast(Of clsLogline).Select(Function(l) l.Number))
         End Using
     End Sub
 

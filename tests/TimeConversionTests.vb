@@ -11,6 +11,14 @@ Public Class TimeConversionTests
     End Sub
 
     <Fact>
+    Public Sub ShortTimeTextsCarryNoSignOverFromTheCallBefore()
+        Assert.Equal("-00:01.05", getConvertTickTo_mssz(-1050))
+        Assert.Equal("00:01.05", getConvertTickTo_mssz(1050))
+        Assert.Equal("00:01", getConvertTickTo_mmss(1050))
+        Assert.Equal("05", getConvertTickTo_zs(-1050))
+    End Sub
+
+    <Fact>
     Public Sub TimeTextsParseToMillisecondsSinceMidnight()
         Assert.Equal(36930000L, getConvertTimeStringToLong("10:15:30"))
         Assert.Equal(-90500L, getConvertTimeStringToLong("-00:01:30.50"))
