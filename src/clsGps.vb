@@ -153,6 +153,7 @@ Public Class clsGps
         Dim ofd As New OpenFileDialog
         ' Replays one log line every 200 ms.
         nmeatimer.Interval = 200
+        RemoveHandler nmeatimer.Tick, AddressOf nmeatimer_Tick
         AddHandler nmeatimer.Tick, AddressOf nmeatimer_Tick
         ofd.InitialDirectory = "c:\"
         ofd.Filter = "txt files (*.txt)|*.txt"
@@ -160,6 +161,7 @@ Public Class clsGps
 
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Sentence = System.IO.File.ReadAllLines(ofd.FileName)
+            count = 0
             IsConnected = True
             RaiseEvent ShowUSBGpsInfo(IsConnected)
             nmeatimer.Enabled = True
@@ -169,7 +171,7 @@ Public Class clsGps
     Private Sub nmeatimer_Tick(sender As Object, e As EventArgs)
         ' The replay advances only while IsCronoRunning is set.
         If IsCronoRunning Then
-            If count < Sentence.Length - 1 Then
+            If count < Sentence.Length Then
                 NMEA.ParseSentence(Sentence(count))
                 count += 1
             Else

@@ -60,4 +60,52 @@ Public Class NmeaTests
         Assert.Empty(Positions)
         Assert.Empty(SatelliteLists)
     End Sub
+
+    ''' <summary>
+    ''' A log opened in the replay's file dialog gives each line once, one line per 200 ms tick, up to
+    ''' its last; a second log in the same session starts at its first line and keeps that pace.
+    ''' </summary>
+    <Fact>
+    Public Sub ReplayedLogsGiveEveryLineOncePerTick()
+        Dim Log As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".txt")
+        Dim Lines As New List(Of String)
+        For Sec = 30 To 32
+            Dim body As String = "GNRMC,1015" & Sec & ".00,A,4629.8340,N,01121.2730,E,12.5,271.3,140624,,,A"
+            Lines.Add("$" & body & "*" & body.Aggregate(0, Function(x, c) x Xor AscW(c)).ToString("X2"))
+        Next
+        File.WriteAllLines(Log, Lines)
+        Dim Gps As New clsGps
+        Dim Replays As New List(Of List(Of Location))
+        Dim Ticks As New List(Of Integer)
+        Dim Gaps As New List(Of Integer)
+        AddHandler Gps.Locationchanged, Sub(l)
+                                            Replays.Last().Add(l)
+                                            Ticks.Add(Environment.TickCount)
+                                        End Sub
+        IsCronoRunning = True
+        For Replay = 1 To 2
+            Replays.Add(New List(Of Location))
+            ' The file dialog is the form Mono's CommonDialog shows; its file name box is the editable one.
+            Dim Tmr As New Timer With {.Interval = 100}
+            AddHandler Tmr.Tick, Sub()
+                                     Dim Dialog = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.GetType.DeclaringType Is GetType(CommonDialog))
+                                     If Dialog Is Nothing Then Return
+                                     Tmr.Stop()
+                                     Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Log
+                                     DirectCast(Dialog.AcceptButton, Button).PerformClick()
+                                 End Sub
+            Tmr.Start()
+            Ticks.Clear()
+            Gps.TextNMEASentence()
+            WaitFor(Function() Not Gps.IsConnected, 5)
+            Gaps.AddRange(Ticks.Skip(1).Zip(Ticks, Function(t, Before) t - Before))
+        Next
+        IsCronoRunning = False
+        File.Delete(Log)
+        Dim Times = Lines.Select(Function(l) New DateTime(2024, 6, 14, 10, 15, CInt(l.Substring(11, 2)), DateTimeKind.Utc).ToLocalTime().Ticks)
+        Assert.Equal(Times, Replays(0).Select(Function(l) l.Time))
+        Assert.Equal(Times, Replays(1).Select(Function(l) l.Time))
+        ' Two lines from one tick come a few milliseconds apart.
+        Assert.All(Gaps, Sub(Gap) Assert.InRange(Gap, 100, Integer.MaxValue))
+    End Sub
 End Class
