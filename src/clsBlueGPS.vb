@@ -52,6 +52,7 @@ Public Class clsBlueGps
     ''' is True.
     ''' </summary>
     Public Sub StopListener()
+        _closing = True
         _lsnr.Stop()
     End Sub
 
@@ -170,8 +171,13 @@ Public Class clsBlueGps
     ''' </summary>
     Private Sub ListenerAccept_Runner(lsnr As BluetoothListener)
         While True
-            ' Blocks until a peer connects.
-            Dim cli As BluetoothClient = lsnr.AcceptBluetoothClient
+            ' Blocks until a peer connects; StopListener ends the wait with an exception.
+            Dim cli As BluetoothClient
+            Try
+                cli = lsnr.AcceptBluetoothClient
+            Catch ex As Exception When _closing
+                Return
+            End Try
             Dim ns As NetworkStream = cli.GetStream()
             ReadMessagesToEnd(ns)
         End While
@@ -199,7 +205,7 @@ Public Class clsBlueGps
             ' thread returns.
             If input Is Nothing Then
                 'peer has shut down; end thread.
-                cli.Close()
+                peer.Close()
                 IsConnected = False
                 RaiseEvent ShowBlueGPSInfo(IsConnected)
                 Dim toast As New ToastMessageShow(Starter.language.Value("strGPSConnectionIsBroken"), "")

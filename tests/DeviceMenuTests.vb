@@ -53,6 +53,30 @@ Public Class DeviceMenuTests
     End Sub
 
     ''' <summary>
+    ''' A receiver that connects to the Bluetooth GPS listener is read until it leaves, which ends the
+    ''' connection with its event; StopListener then ends the listener's wait for the next one.
+    ''' </summary>
+    <Fact>
+    Public Sub IncomingReceiverIsReadUntilItLeavesAndStopListenerEndsTheWait()
+        Dim Bt As New clsBlueGps
+        Dim Seen As New List(Of String)
+        AddHandler Bt.Locationchanged, Sub(l) Seen.Add("position")
+        AddHandler Bt.ShowBlueGPSInfo, Sub(Connected) Seen.Add("connected " & Connected)
+        Dim Lsnr As Object = GetType(clsBlueGps).GetField("_lsnr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Bt)
+        Dim Tcp As TcpListener = Lsnr.GetType.GetField("_tcp", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Lsnr)
+        Using Receiver As New TcpClient
+            Receiver.Connect(CType(Tcp.LocalEndpoint, IPEndPoint))
+            Dim Line() As Byte = Encoding.ASCII.GetBytes("$GNRMC,101530.00,A,4629.8340,N,01121.2730,E,12.5,271.3,140624,,,A*71" & vbCrLf)
+            Receiver.GetStream.Write(Line, 0, Line.Length)
+        End Using
+        WaitFor(Function() Seen.Count >= 2, 5)
+        Bt.StopListener()
+        ' The wait that StopListener ends fails on the listener's own thread, after this returns.
+        Threading.Thread.Sleep(1000)
+        Assert.Equal({"position", "connected False"}, Seen)
+    End Sub
+
+    ''' <summary>
     ''' Without a sensor kit, menu USB button ends in its not-found toast; a trigger line from the
     ''' kit ("b"), fed to the reader its serial port fills, records a stop in the main table.
     ''' </summary>
