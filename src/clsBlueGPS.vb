@@ -91,6 +91,7 @@ Public Class clsBlueGps
             ' Creating a client works as the probe for a usable Bluetooth stack. If it throws,
             ' both flags are cleared.
             Dim bc As New BluetoothClient
+            bc.Close()
             IsEnabled = True
             IsInterfaceAvailable = True
             StartListener()

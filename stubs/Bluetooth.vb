@@ -169,7 +169,7 @@ Namespace Global.InTheHand.Net.Sockets
         End Property
 
         Public Sub Close()
-            _tcp.Close()
+            If _tcp IsNot Nothing Then _tcp.Close()
         End Sub
     End Class
 
