@@ -130,7 +130,7 @@ Public Class clsFelUsb
 
     Private Sub Port_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived
         Dim bytesInPort As Integer = Port.BytesToRead
-        Dim readBuffer(bytesInPort) As Byte
+        Dim readBuffer(bytesInPort - 1) As Byte
         If bytesInPort > 0 Then
             Port.Read(readBuffer, LastOffset, bytesInPort)
             asynctext.UsbData(readBuffer)
@@ -138,7 +138,6 @@ Public Class clsFelUsb
         End If
         LastOffset = 0
         bytesInPort = 0
-        Port.DiscardInBuffer()
     End Sub
 
     Private Sub asynctext_NewText(Text As String) Handles asynctext.NewText

@@ -117,9 +117,8 @@ Public Class clsGps
 
     Private Sub ReceivedBytes(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived
         Dim bytesInPort As Integer = Port.BytesToRead
-        ' VB array bounds are inclusive, so the buffer holds bytesInPort + 1 bytes and the last
-        ' byte stays zero.
-        Dim readBuffer As Byte() = New Byte(bytesInPort) {}
+        ' VB array bounds are inclusive, so the upper bound bytesInPort - 1 gives bytesInPort bytes.
+        Dim readBuffer As Byte() = New Byte(bytesInPort - 1) {}
         If bytesInPort > 0 Then
             DisconnectTicks = 0
             Port.Read(readBuffer, LastOffset, bytesInPort)
@@ -129,8 +128,6 @@ Public Class clsGps
         ' LastOffset is reset here after every call, so each read starts at index 0.
         LastOffset = 0
         bytesInPort = 0
-        ' Drops anything that arrived after BytesToRead was taken.
-        Port.DiscardInBuffer()
     End Sub
 
     Private Sub asynctext_NewText(Text As String) Handles asynctext.NewText
