@@ -98,8 +98,8 @@ Public Class clsFelUsb
             Next
         Next
 
+        messageshow.ToastStop()
         If Not IsConnected Then
-            messageshow.ToastStop()
             messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
             messageshow.Show()
         End If
@@ -125,7 +125,7 @@ Public Class clsFelUsb
     End Sub
 
     Public Function IsOpen() As Boolean
-        Return Port.IsOpen
+        Return Port IsNot Nothing AndAlso Port.IsOpen
     End Function
 
     Private Sub Port_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived

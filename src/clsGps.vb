@@ -83,11 +83,9 @@ Public Class clsGps
             End If
         Next
 
-        If Not IsConnected Then
-            messageshow.ToastStop()
-            messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
-            messageshow.Show()
-        End If
+        messageshow.ToastStop()
+        messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
+        messageshow.Show()
 
         Try
             SerPort.Close()
@@ -112,7 +110,7 @@ Public Class clsGps
 
     Public Function IsOpen() As Boolean
         IsOpen = False
-        IsOpen = Port.IsOpen
+        If Port IsNot Nothing Then IsOpen = Port.IsOpen
     End Function
 
     Private Sub ReceivedBytes(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived
