@@ -84,7 +84,8 @@ Public Class clsFelUsb
                 GetUSBDevice(SerPort)
                 System.Threading.Thread.Sleep(1000)
                 Dim PortName As String
-                PortName = SerPort.ReadExisting()
+                ' Mono's ReadExisting waits for data when none is buffered, so BytesToRead is asked first.
+                PortName = If(SerPort.BytesToRead > 0, SerPort.ReadExisting(), "")
                 If IsFSArduinoDevice(PortName) Then
                     seriellerPort = SerPort
                     If Not IsConnected Then
