@@ -84,7 +84,8 @@ Public Class clsFelUsb
                 GetUSBDevice(SerPort)
                 System.Threading.Thread.Sleep(1000)
                 Dim PortName As String
-                PortName = SerPort.ReadExisting()
+                ' Mono's ReadExisting waits for data when none is buffered, so BytesToRead is asked first.
+                PortName = If(SerPort.BytesToRead > 0, SerPort.ReadExisting(), "")
                 If IsFSArduinoDevice(PortName) Then
                     seriellerPort = SerPort
                     If Not IsConnected Then
@@ -98,8 +99,8 @@ Public Class clsFelUsb
             Next
         Next
 
+        messageshow.ToastStop()
         If Not IsConnected Then
-            messageshow.ToastStop()
             messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
             messageshow.Show()
         End If
@@ -125,12 +126,12 @@ Public Class clsFelUsb
     End Sub
 
     Public Function IsOpen() As Boolean
-        Return Port.IsOpen
+        Return Port IsNot Nothing AndAlso Port.IsOpen
     End Function
 
     Private Sub Port_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived
         Dim bytesInPort As Integer = Port.BytesToRead
-        Dim readBuffer(bytesInPort) As Byte
+        Dim readBuffer(bytesInPort - 1) As Byte
         If bytesInPort > 0 Then
             Port.Read(readBuffer, LastOffset, bytesInPort)
             asynctext.UsbData(readBuffer)
@@ -138,7 +139,6 @@ Public Class clsFelUsb
         End If
         LastOffset = 0
         bytesInPort = 0
-        Port.DiscardInBuffer()
     End Sub
 
     Private Sub asynctext_NewText(Text As String) Handles asynctext.NewText

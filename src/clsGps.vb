@@ -83,11 +83,9 @@ Public Class clsGps
             End If
         Next
 
-        If Not IsConnected Then
-            messageshow.ToastStop()
-            messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
-            messageshow.Show()
-        End If
+        messageshow.ToastStop()
+        messageshow = New ToastMessageShow(language.Value("strUSBDeviceNotFound"), "")
+        messageshow.Show()
 
         Try
             SerPort.Close()
@@ -112,14 +110,13 @@ Public Class clsGps
 
     Public Function IsOpen() As Boolean
         IsOpen = False
-        IsOpen = Port.IsOpen
+        If Port IsNot Nothing Then IsOpen = Port.IsOpen
     End Function
 
     Private Sub ReceivedBytes(sender As Object, e As SerialDataReceivedEventArgs) Handles Port.DataReceived
         Dim bytesInPort As Integer = Port.BytesToRead
-        ' VB array bounds are inclusive, so the buffer holds bytesInPort + 1 bytes and the last
-        ' byte stays zero.
-        Dim readBuffer As Byte() = New Byte(bytesInPort) {}
+        ' VB array bounds are inclusive, so the upper bound bytesInPort - 1 gives bytesInPort bytes.
+        Dim readBuffer As Byte() = New Byte(bytesInPort - 1) {}
         If bytesInPort > 0 Then
             DisconnectTicks = 0
             Port.Read(readBuffer, LastOffset, bytesInPort)
@@ -129,8 +126,6 @@ Public Class clsGps
         ' LastOffset is reset here after every call, so each read starts at index 0.
         LastOffset = 0
         bytesInPort = 0
-        ' Drops anything that arrived after BytesToRead was taken.
-        Port.DiscardInBuffer()
     End Sub
 
     Private Sub asynctext_NewText(Text As String) Handles asynctext.NewText
@@ -153,6 +148,7 @@ Public Class clsGps
         Dim ofd As New OpenFileDialog
         ' Replays one log line every 200 ms.
         nmeatimer.Interval = 200
+        RemoveHandler nmeatimer.Tick, AddressOf nmeatimer_Tick
         AddHandler nmeatimer.Tick, AddressOf nmeatimer_Tick
         ofd.InitialDirectory = "c:\"
         ofd.Filter = "txt files (*.txt)|*.txt"
@@ -160,6 +156,7 @@ Public Class clsGps
 
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Sentence = System.IO.File.ReadAllLines(ofd.FileName)
+            count = 0
             IsConnected = True
             RaiseEvent ShowUSBGpsInfo(IsConnected)
             nmeatimer.Enabled = True
@@ -169,7 +166,7 @@ Public Class clsGps
     Private Sub nmeatimer_Tick(sender As Object, e As EventArgs)
         ' The replay advances only while IsCronoRunning is set.
         If IsCronoRunning Then
-            If count < Sentence.Length - 1 Then
+            If count < Sentence.Length Then
                 NMEA.ParseSentence(Sentence(count))
                 count += 1
             Else
