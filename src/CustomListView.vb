@@ -109,7 +109,7 @@ Public Class CustomListView
         values.RemoveAt(Index)
         items.RemoveAt(Index)
         heights.RemoveAt(Index)
-        sv.Controls.RemoveAt(Index)
+        sv.Controls.Remove(p)
         ' Passing the old height means later rows shift only by the height difference and no new
         ' divider is added, so replacing a row of 40 with one of 60 moves them down 20.
         InsertAtImpl(Index, pnl, ItemHeight, Value, OldHeight)
@@ -146,6 +146,7 @@ Public Class CustomListView
             items.Insert(Index, Pnl)
             heights.Insert(Index, ItemHeight)
             sv.Controls.Add(Pnl)
+            Pnl.Tag = Index
         End If
         sv.Height = sv.Height + ItemHeight - InitialHeight + divHeight
         ' The first row also gets the divider above it.

@@ -20,4 +20,26 @@ Public Class CustomListViewTests
         lv.Clear()
         Assert.Equal(0, lv.GetSize)
     End Sub
+
+    ''' <summary>
+    ''' A row put in the middle takes its index, and replacing it takes that row off the view.
+    ''' </summary>
+    <Fact>
+    Public Sub RowsInsertedAndReplacedInTheMiddleKeepTheirIndex()
+        Dim lv As New CustomListView
+        Dim rows As New List(Of Panel)
+        For i = 0 To 2
+            rows.Add(New Panel)
+            lv.Add(rows(i), 40, "v" & i)
+        Next
+        Dim inserted As New Panel
+        lv.InsertAt(1, inserted, 40, "new")
+        Assert.Equal(1, lv.GetItemFromView(inserted))
+        Assert.Equal(2, lv.GetItemFromView(rows(1)))
+        Dim replacement As New Panel
+        lv.ReplaceAt(1, replacement, 60, "r")
+        Assert.Null(inserted.Parent)
+        Assert.Same(replacement.Parent, rows(1).Parent)
+        Assert.Equal("r", lv.GetValue(lv.GetItemFromView(replacement)))
+    End Sub
 End Class
