@@ -66,7 +66,8 @@ Public Class clsPMEditText
     End Sub
 
     Private Sub pnl_Click(sender As Object, e As EventArgs)
-        Dim result As String = InputBox("", Item.lblTitel.Text, Item.lblValue.Text)
+        ' A stored password is not shown: its box starts empty, and an empty answer keeps it.
+        Dim result As String = InputBox("", Item.lblTitel.Text, If(IsPasswordMode, "", Item.lblValue.Text))
         ' An empty result is treated as cancel, so this row can never store an empty value.
         If result <> "" Then
             Item.lblValue.Text = result

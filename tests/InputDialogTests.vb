@@ -33,6 +33,32 @@ Public Class InputDialogTests
         Assert.Equal("gone", row.lblValue.Text)
     End Sub
 
+    ''' <summary>
+    ''' The password row's input box starts empty, and what is typed there is the new password.
+    ''' </summary>
+    <Fact>
+    Public Sub PasswordRowAsksForANewPasswordWithoutShowingTheStoredOne()
+        TestApp.Init()
+        manager.SetString("txtTestPassword", "secret")
+        Dim row As New clsPMEditText
+        row.Initialize("txtTestPassword", "Password", 524288, True, "", "", "", "", False)
+        Dim offered As String = Nothing
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 Dim box = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "Password")
+                                 If box Is Nothing Then Return
+                                 tmr.Stop()
+                                 Dim field = box.Controls.OfType(Of TextBox).Single
+                                 offered = field.Text
+                                 field.Text = "new secret"
+                                 box.AcceptButton.PerformClick()
+                             End Sub
+        tmr.Start()
+        WhenShown.Click(row.pnl)
+        Assert.Equal("", offered)
+        Assert.Equal("new secret", manager.GetString("txtTestPassword"))
+    End Sub
+
     ' clsPMScrollView's row (layCustomItem) cannot be built here: libgdiplus fails Font.Height for
     ' the private FontAwesome font, so the dialog is driven as clsPMScrollView.pnl_Click drives it.
     <Fact>
