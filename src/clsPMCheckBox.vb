@@ -31,8 +31,9 @@ Public Class clsPMCheckBox
         strOff = SummaryOff
 
         ' The checked state is read from the store before the CheckedChanged handler is attached
-        ' below. This assignment therefore neither writes back nor notifies dependants.
-        Item.cbx.Checked = mPMAllg.manager.GetBoolean(key)
+        ' below. This assignment therefore neither writes back nor notifies dependants. A key never
+        ' stored shows Defaultvalue.
+        Item.cbx.Checked = If(mPMAllg.manager.ContainsKey(key), mPMAllg.manager.GetBoolean(key), Defaultvalue)
         strDipendency = DipendencyKey
         strDipendencyValue = DipendencyValue
         blDipendencyValueIsTrue = DipendencyValueIsTrue

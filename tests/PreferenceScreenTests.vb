@@ -96,6 +96,24 @@ Public Class PreferenceScreenTests
     End Sub
 
     ''' <summary>
+    ''' A check box row shows its default while nothing is stored; once a click has stored the other
+    ''' state, the row shows what is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckBoxRowShowsItsDefaultUntilAValueIsStored()
+        Dim row As New clsPMCheckBox
+        row.Initialize("chkTestDefault", "Check", "on", "off", True, "", "", False)
+        Dim item As layCheckBox = row.pnl.Controls(0)
+        Assert.True(item.cbx.Checked)
+        Assert.Equal("on", item.lblValue.Text)
+        ClickOn(row.pnl)
+        Assert.Equal("False", manager.GetString("chkTestDefault"))
+        Dim again As New clsPMCheckBox
+        again.Initialize("chkTestDefault", "Check", "on", "off", True, "", "", False)
+        Assert.False(DirectCast(again.pnl.Controls(0), layCheckBox).cbx.Checked)
+    End Sub
+
+    ''' <summary>
     ''' Releases the mouse over ctl, which raises clsButton.Click and the tool bar's back arrow.
     ''' </summary>
     Private Shared Sub MouseUp(ctl As Control)
