@@ -43,9 +43,7 @@ Public Class clsMenu
         IsMenuShow = True
         Timer1.Interval = 10
         Timer1.Start()
-        ' Assigns Visible the result of comparing Visible with False, so it flips the current
-        ' visibility rather than always setting it to True.
-        Me.Visible = Me.Visible = False
+        Me.Visible = True
         Me.BringToFront()
     End Sub
     Private Sub clsMenu_Click(sender As Object, e As EventArgs) Handles Me.Click
