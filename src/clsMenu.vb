@@ -31,8 +31,9 @@ Public Class clsMenu
     End Sub
     Private Sub pnlTitel_Paint(sender As Object, e As PaintEventArgs) Handles pnlTitel.Paint
         Dim aRect As Rectangle = New Rectangle(0, 0, pnlTitel.Width, pnlTitel.Height)
-        Dim aBrush As LinearGradientBrush = New LinearGradientBrush(aRect, colGradient1, colGradient2, LinearGradientMode.Horizontal)
-        e.Graphics.FillRectangle(aBrush, aRect)
+        Using aBrush As LinearGradientBrush = New LinearGradientBrush(aRect, colGradient1, colGradient2, LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(aBrush, aRect)
+        End Using
     End Sub
 
 #End Region
@@ -78,9 +79,8 @@ Public Class clsMenu
             'check whether the animation should stop or not
             If pnlMenu.Location.X <= -pnlMenu.Width Then
                 Timer1.Stop()
-                ' Flips Visible once the panel is fully off the left edge, in the same way as in
-                ' ShowMenu.
-                Me.Visible = Me.Visible = False
+                ' Hidden once the panel is fully off the left edge.
+                Me.Visible = False
             End If
         End If
     End Sub
