@@ -36,8 +36,8 @@ Public Class layCheckBox
         Using gr As Graphics = Label1.CreateGraphics()
             Dim strängeGröße As SizeF
             strängeGröße = gr.MeasureString(Text, Label1.Font, Width)
-            ' Rounded line count; a measured height under half of intValue gives 0 lines.
-            Dim x As Integer = strängeGröße.Height / intValue + 0.5
+            ' Lines of ZeilenHöhe needed to hold the text; a partly filled last line counts.
+            Dim x As Integer = Math.Ceiling(strängeGröße.Height / ZeilenHöhe)
             If x >= 1 Then LebelHeight = ZeilenHöhe * x
         End Using
 

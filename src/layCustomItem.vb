@@ -43,8 +43,8 @@ Public Class layCustomItem
         Using gr As Graphics = Label1.CreateGraphics()
             Dim strängeGröße As SizeF
             strängeGröße = gr.MeasureString(Text, Label1.Font, Width)
-            ' Lines are rounded, so a partly filled last line may not count.
-            Dim x As Integer = strängeGröße.Height / intValue + 0.5
+            ' Lines of ZeilenHöhe needed to hold the text; a partly filled last line counts.
+            Dim x As Integer = Math.Ceiling(strängeGröße.Height / ZeilenHöhe)
             If x >= 1 Then LebelHeight = ZeilenHöhe * x
         End Using
 
