@@ -194,8 +194,8 @@ Public Class LockButton
     End Sub
 
     Private Sub lblLock_Click(sender As Object, e As EventArgs) Handles lblLock.Click
-        ' This flips the field only; the icon keeps its glyph and colour.
-        IsLocked = Not IsLocked
+        ' Through LockClose, so the icon shows the new state.
+        LockClose = Not IsLocked
 
         ' Raised after the toggle, so handlers read the new state from IsLockClosed.
         RaiseEvent Lock(Me, e)
