@@ -9,7 +9,7 @@ Public Class LockButton
     Dim IsLocked As Boolean
     Dim Colorlocked As Color
     Dim Colorunlocked As Color
-    Dim btnColor As Color
+    Dim btnColor As Color = Color.FromArgb(Color.Gray.ToArgb())
 
     Public Sub New()
         InitializeComponent()
@@ -180,16 +180,19 @@ Public Class LockButton
         RoundedCornerGraphicsPath.AddArc(x, y, intCornerRadius, intCornerRadius, 180, 90)
         RoundedCornerGraphicsPath.CloseFigure()
 
-        If Me.Enabled Then
-            btnColor = Color.FromArgb(Color.Gray.ToArgb())
-        Else
-            btnColor = Color.FromArgb(Color.Silver.ToArgb())
+        ' btnColor is gray, or silver while the mouse is pressed on the label; disabled is silver.
+        Dim fillColor As Color = btnColor
+        If Not Me.Enabled Then
+            fillColor = Color.FromArgb(Color.Silver.ToArgb())
         End If
 
         ' Drawing rounded corners
-        e.Graphics.DrawPath(New Pen(Color.Gray, 1), RoundedCornerGraphicsPath)
-        ' Filling after drawing covers the inner half of the outline stroke.
-        e.Graphics.FillPath(New SolidBrush(btnColor), RoundedCornerGraphicsPath)
+        Using pn As New Pen(Color.Gray, 1), br As New SolidBrush(fillColor)
+            e.Graphics.DrawPath(pn, RoundedCornerGraphicsPath)
+            ' Filling after drawing covers the inner half of the outline stroke.
+            e.Graphics.FillPath(br, RoundedCornerGraphicsPath)
+        End Using
+        RoundedCornerGraphicsPath.Dispose()
 
     End Sub
 
