@@ -45,10 +45,9 @@ Public Class clsPreferenceManager
 
         End If
 
-        ' Leaves the connection open for the object's lifetime. IsInitialized is set whatever
-        ' Datenbank_Open returns.
-        Datenbank_Open()
-        IsInitialized = True
+        ' Leaves the connection open for the object's lifetime. IsInitialized tells whether it
+        ' opened.
+        IsInitialized = Datenbank_Open()
     End Sub
 
     Public Function GetAll() As List(Of String)
