@@ -107,6 +107,7 @@ Public Class clsPMList
             manager.SetString(strKey, lblValue.Text)
             DipendencyKeyChanged(strKey)
         End If
+        mItem.Dispose()
 
     End Sub
     ''' <summary>
