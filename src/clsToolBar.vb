@@ -153,11 +153,16 @@ Public Class clsToolBar
         RaiseEvent NavigationItemClick(sender, e)
     End Sub
     ''' <summary>
-    ''' The next AddBarButton starts again at one slot.
+    ''' The next AddBarButton starts again at one slot; the title gets the freed width back.
     ''' </summary>
     Public Sub Clear()
+        For i As Integer = Me.pnlButton.Controls.Count - 1 To 0 Step -1
+            Me.pnlButton.Controls(i).Dispose()
+        Next
         Me.pnlButton.Controls.Clear()
         Me.BarButtonCount = 0
+        Me.pnlButton.Width = 0
+        ToolBar_Resize(Me, Nothing)
     End Sub
     ''' <summary>
     ''' Indicator_None leaves the label empty but still one bar height wide, with its font
