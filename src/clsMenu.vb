@@ -31,8 +31,9 @@ Public Class clsMenu
     End Sub
     Private Sub pnlTitel_Paint(sender As Object, e As PaintEventArgs) Handles pnlTitel.Paint
         Dim aRect As Rectangle = New Rectangle(0, 0, pnlTitel.Width, pnlTitel.Height)
-        Dim aBrush As LinearGradientBrush = New LinearGradientBrush(aRect, colGradient1, colGradient2, LinearGradientMode.Horizontal)
-        e.Graphics.FillRectangle(aBrush, aRect)
+        Using aBrush As LinearGradientBrush = New LinearGradientBrush(aRect, colGradient1, colGradient2, LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(aBrush, aRect)
+        End Using
     End Sub
 
 #End Region
@@ -43,9 +44,7 @@ Public Class clsMenu
         IsMenuShow = True
         Timer1.Interval = 10
         Timer1.Start()
-        ' Assigns Visible the result of comparing Visible with False, so it flips the current
-        ' visibility rather than always setting it to True.
-        Me.Visible = Me.Visible = False
+        Me.Visible = True
         Me.BringToFront()
     End Sub
     Private Sub clsMenu_Click(sender As Object, e As EventArgs) Handles Me.Click
@@ -80,9 +79,8 @@ Public Class clsMenu
             'check whether the animation should stop or not
             If pnlMenu.Location.X <= -pnlMenu.Width Then
                 Timer1.Stop()
-                ' Flips Visible once the panel is fully off the left edge, in the same way as in
-                ' ShowMenu.
-                Me.Visible = Me.Visible = False
+                ' Hidden once the panel is fully off the left edge.
+                Me.Visible = False
             End If
         End If
     End Sub
