@@ -16,7 +16,8 @@ runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all
 cd tests/bin/Debug/net48
 set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" C4Timekeeper.Tests.dll -noshadow -parallel none | tee /tmp/c4t-tests.log
+# A test that waits for good is named after a minute (xunit.runner.json) and stopped after 15.
+timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" C4Timekeeper.Tests.dll -noshadow -parallel none | tee /tmp/c4t-tests.log
 rc=${PIPESTATUS[0]}
 set -e
 awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) } }
