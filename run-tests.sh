@@ -14,6 +14,9 @@ grep -q "www.license-server.example" /etc/hosts || echo "127.0.0.1 www.license-s
 dotnet build tests/C4Timekeeper.Tests.vbproj -nologo -v q
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
+# Mono's file dialog starts in the last folder it kept in ~/.mono; where that folder is gone, it stops
+# on a message box. The tests run with a home of their own, so no earlier run decides where it starts.
+export HOME="$(mktemp -d)"
 cd tests/bin/Debug/net48
 set +e
 # A test that waits for good is named after a minute (xunit.runner.json) and stopped after 15.
