@@ -17,7 +17,7 @@ Public Class clsCheckBox
         Me.cbx.BackColor = Color.Transparent
         Me.cbx.Font = CustomFont.CreateFontAwesome(28)
         ' Must match the unchecked glyph set in cbx_CheckedChanged.
-        Me.cbx.Text = ChrW(-3946)
+        Me.cbx.Text = ChrW(&HF096)
         Me.cbx.UseCompatibleTextRendering = True
         Me.cbx.Checked = False
     End Sub
@@ -26,9 +26,9 @@ Public Class clsCheckBox
 
     Private Sub cbx_CheckedChanged(sender As Object, e As EventArgs) Handles cbx.CheckedChanged
         If cbx.Checked Then
-            cbx.Text = ChrW(-4026)
+            cbx.Text = ChrW(&HF046)
         Else
-            cbx.Text = ChrW(-3946)
+            cbx.Text = ChrW(&HF096)
 
         End If
         ' Re-raised with Me as sender, so handlers see the wrapper, not cbx.

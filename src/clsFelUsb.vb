@@ -226,13 +226,12 @@ Public Class clsFelUsb
     ''' Runs every 500 ms while connected. It clears a stale speed, then requests a new reading.
     ''' </summary>
     Private Sub timerSpeed_Tick(sender As Object, e As EventArgs) Handles timerSpeed.Tick
-        ' DateTime ticks are 100 ns, so 10,000,000 is one second. The speed drops to zero when no
-        ' speed line came within that time.
-        If Date.Now.Ticks - last_starttime >= 10000000 Then
+        ' The speed drops to zero when no speed line came within one second.
+        If Date.Now.Ticks - last_starttime >= TimeSpan.TicksPerSecond Then
             Speed = 0
         End If
         'Get speed
-        Dim speedval = System.Text.Encoding.ASCII.GetBytes("" & 21 & "")
+        Dim speedval = System.Text.Encoding.ASCII.GetBytes("21")
         Try
             ' Write errors are ignored here; a lost port is handled by ConnectionTimer_Tick.
             If Port.IsOpen Then Port.Write(speedval, 0, speedval.Length)

@@ -175,7 +175,7 @@ Public Class clsToolBar
             s = ChrW(&HF0C9)
         ElseIf Value = IndicatorType.Indicator_Back Then
             Me.lblUpIndicator.Font = CreateMaterialIcons(32)
-            s = ChrW(58820)
+            s = ChrW(&HE5C4)
         End If
         Me.Indicatortyp = Value
         Me.lblUpIndicator.Text = s

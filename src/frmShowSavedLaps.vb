@@ -178,7 +178,7 @@ Public Class frmShowSavedLaps
         Dim log As clsLogline
         Dim aryCol() As String
         Dim tmpTime As Long = 0
-        Dim tmpNumber As String = CStr(0)
+        Dim tmpNumber As String = "0"
 
         'prüfe modus Normal oder Stop
         If aryRows.Length > 0 Then
@@ -412,9 +412,9 @@ Public Class frmShowSavedLaps
             If aryLines(I).Contains("Stoptime") Then
                 For j As Integer = 0 To colDim - 1
                     ' Column letters come from Chr(65 + j), which covers A to Z only.
-                    activeWorksheet(CStr(Chr(65 + j)) & I + 1).Value = aryCols(j)
-                    activeWorksheet(CStr(Chr(65 + j)) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
-                    activeWorksheet(CStr(Chr(65 + j)) & I + 1).Font.Bold = True
+                    activeWorksheet(Chr(65 + j) & I + 1).Value = aryCols(j)
+                    activeWorksheet(Chr(65 + j) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
+                    activeWorksheet(Chr(65 + j) & I + 1).Font.Bold = True
                 Next
             Else
                 'format Time
@@ -425,7 +425,7 @@ Public Class frmShowSavedLaps
                     If (j > 0 And (colDim > 2 And Not j = colDim - 1) Or colDim = 2 And j > 0) Then
                         activeWorksheet(Chr(65 + j) & (I + 1).ToString).NumberFormat = "HH:mm:ss.000"
                         activeWorksheet(Chr(65 + j) & (I + 1).ToString).ColumnWidth = 15
-                        activeWorksheet(CStr(Chr(65 + j)) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
+                        activeWorksheet(Chr(65 + j) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
                     End If
                     ' A first column that holds ":" is split after the colon into A and B. The
                     ' loop then skips B, so that column's own value is not written.
@@ -435,7 +435,7 @@ Public Class frmShowSavedLaps
                         j = j + 1
                     Else
                         activeWorksheet(Chr(65 + j) & (I + 1).ToString).Value = aryCols(j)
-                        activeWorksheet(CStr(Chr(65 + j)) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
+                        activeWorksheet(Chr(65 + j) & I + 1).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
                     End If
                 Next
             End If

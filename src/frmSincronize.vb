@@ -43,9 +43,9 @@ Public Class frmSincronize
   End Sub
 
   Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-    ' Ticks count 100 ns units, so dividing by 10000 gives milliseconds, to which the millisecond
-    ' offset is added; an offset of 1500 shows the clock 1.5 s ahead.
-    Dim myTime As Long = CLng(DateTime.Now.Ticks / 10000 + lngTimer)
+    ' Ticks divided by TicksPerMillisecond give milliseconds, to which the millisecond offset is
+    ' added; an offset of 1500 shows the clock 1.5 s ahead.
+    Dim myTime As Long = CLng(DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond + lngTimer)
 
     If tbtnSound.Checked Then
       ' Second of the minute; a beep sounds only when it changes, not on every 10 ms tick.

@@ -21,7 +21,7 @@ Public Class frmStartTable
         ToolBar1.SubTitel = ""
         ToolBar1.UpIndicator = clsToolBar.IndicatorType.Indicator_Back
 
-        ToolBar1.AddBarButton(CStr(&HF014), "mnuDeleteAll", True)
+        ToolBar1.AddBarButton(&HF014, "mnuDeleteAll", True)
 
         ToolBar1.BackColor = frmMain.BackColorDark
         Keyboard = New frmKeyboard
@@ -65,8 +65,9 @@ Public Class frmStartTable
     End Sub
 
     Private Sub GpsTimer_Tick(sender As Object, e As EventArgs) Handles GpsTimer.Tick
-        ' Ticks / 10000 gives milliseconds, so the clock shows the time elapsed since lngTimer.
-        Dim lngDiffTime As Long = (Date.Now.Ticks / 10000) - lngTimer
+        ' Ticks / TicksPerMillisecond gives milliseconds, so the clock shows the time elapsed since
+        ' lngTimer.
+        Dim lngDiffTime As Long = (Date.Now.Ticks / TimeSpan.TicksPerMillisecond) - lngTimer
         lblClock.Text = getConvertTickTo_HHmmss(lngDiffTime)
     End Sub
 
@@ -195,9 +196,9 @@ Public Class frmStartTable
 
         If lstLogStartTable.Count = 0 Then
             ' The first start time is the current time cut down to the whole interval, in
-            ' milliseconds, plus one interval. A tick is 100 ns, so AddSeconds * 10000 ticks make
-            ' one interval. At 10:15:42 this gives 10:16:00 with 60 s or with 30 s.
-            StarttimeTick = Date.Now.Ticks \ (AddSeconds * 10000)
+            ' milliseconds, plus one interval. AddSeconds * TicksPerMillisecond ticks make one
+            ' interval. At 10:15:42 this gives 10:16:00 with 60 s or with 30 s.
+            StarttimeTick = Date.Now.Ticks \ (AddSeconds * TimeSpan.TicksPerMillisecond)
             StarttimeTick = StarttimeTick * AddSeconds + AddSeconds
         Else
             ' Every later starter follows the last entry's start time, not the clock. Editing the

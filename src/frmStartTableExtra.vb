@@ -26,7 +26,7 @@ Public Class frmStartTableExtra
         ToolBar1.Titel = language.Value("strStartTable")
         ToolBar1.SubTitel = ""
         ToolBar1.UpIndicator = clsToolBar.IndicatorType.Indicator_Back
-        ToolBar1.AddBarButton(CStr(61460), "mnuDeleteAll", True)
+        ToolBar1.AddBarButton(&HF014, "mnuDeleteAll", True)
 
         ToolBar1.BackColor = frmMain.BackColorDark
 
@@ -104,7 +104,7 @@ Public Class frmStartTableExtra
     Private Sub GpsTimer_Tick(sender As Object, e As EventArgs) Handles GpsTimer.Tick
 
         ' Milliseconds since lngTimer.
-        Dim lngTimerRun As Long = (Date.Now.Ticks / (10000) - lngTimer)
+        Dim lngTimerRun As Long = (Date.Now.Ticks / TimeSpan.TicksPerMillisecond - lngTimer)
 
         lblClock.Text = getConvertTickTo_HHmmss(lngTimerRun)
 
@@ -217,7 +217,7 @@ Public Class frmStartTableExtra
 
         Dim Ret As Integer = MsgBox(language.Value("msgSicher"), mstyle, title)
 
-        If Ret = 6 Then
+        If Ret = vbYes Then
 
             scrTable.RemoveAt(scrTable.GetItemFromView(style))
             lstLogStartTableExtra.RemoveAt(style.Tag)
@@ -287,8 +287,8 @@ Public Class frmStartTableExtra
         Dim StartInterval As Long = NextInterval()
 
         If lstLogStartTableExtra.Count = 0 Then
-            ' Whole intervals since the DateTime epoch. 10000 ticks make one millisecond.
-            lngTimerRun = (Date.Now.Ticks \ (10000 * StartInterval))
+            ' Whole intervals since the DateTime epoch.
+            lngTimerRun = (Date.Now.Ticks \ (TimeSpan.TicksPerMillisecond * StartInterval))
             ' Converts back to milliseconds on the interval, then adds one interval. Example: at
             ' 10:15:42 with 30 s, the first row starts at 10:16:00.
             lngTimerRun = (lngTimerRun * StartInterval) + StartInterval

@@ -8,7 +8,7 @@ Public Class layItemExtra
         lblCxtmenu.Font = CustomFont.CreateFontAwesome(24)
         ' Glyph only renders correctly with the FontAwesome font set above.
         lblCxtmenu.Text = ChrW(&HF142) 'ellipsis-v
-        lblCxtmenu.ForeColor = Color.FromArgb(-14774017)
+        lblCxtmenu.ForeColor = Color.DodgerBlue
         lblCxtmenu.UseCompatibleTextRendering = True
     End Sub
 

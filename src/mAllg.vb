@@ -113,11 +113,11 @@ Module mAllg
     End Function
 
     ''' <summary>
-    ''' .NET ticks are 100 ns, so dividing by 10000 gives milliseconds. "/" produces a Double, and
+    ''' Dividing .NET ticks by TicksPerMillisecond gives milliseconds. "/" produces a Double, and
     ''' converting back to Long rounds to the nearest value instead of truncating.
     ''' </summary>
     Private Function ConvertNetTicksToB4xTicks(ticks As Long) As Long
-        Return (ticks - New Date(1970, 1, 1, 0, 0, 0).Ticks) / 10000
+        Return (ticks - New Date(1970, 1, 1, 0, 0, 0).Ticks) / TimeSpan.TicksPerMillisecond
     End Function
 
     Public Function B4xDatetimeNow() As Long
@@ -273,9 +273,9 @@ Module mAllg
         tmpTime = TimeSpan.Parse(myStr)
 
         If stime.StartsWith("-") Then
-            Return tmpTime.Ticks / 10000 * -1
+            Return tmpTime.Ticks / TimeSpan.TicksPerMillisecond * -1
         Else
-            Return tmpTime.Ticks / 10000
+            Return tmpTime.Ticks / TimeSpan.TicksPerMillisecond
         End If
 
     End Function
