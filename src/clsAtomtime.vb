@@ -8,7 +8,7 @@ Public Class clsAtomtime
     Private TimerInterval As Double
     Private quality As Integer
 
-    Dim snpt As New clsSNTP
+    Dim sntp As New clsSNTP
 
     Public Sub New()
         TimerInterval = 0.1
@@ -63,7 +63,7 @@ Public Class clsAtomtime
                     CallByName(frmMain, "InfoMsgboxClose", CallType.Method)
                     scheduledTimer.Enabled = False
                 End If
-                If quality < 5 Then SendTimeDiff(snpt.GetTime(NTPServer))
+                If quality < 5 Then SendTimeDiff(sntp.GetTime(NTPServer))
             End If
         End If
     End Sub

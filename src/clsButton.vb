@@ -74,7 +74,7 @@ Public Class clsButton
     ''' <summary>
     ''' Images are chosen here, so each Status change needs an Invalidate to show.
     ''' </summary>
-    Private Sub ImageButton_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub clsButton_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Select Case Me.Status
             Case ButtonStatus.Normal
                 Me.Button1.BackgroundImage = Me.imgNormal

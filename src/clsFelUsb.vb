@@ -14,9 +14,9 @@ Public Class clsFelUsb
     Public Event CallFromUSBDevice(StartTime As Long)
     Public IsConnected As Boolean
     Dim mySpeed As Double
-    Dim last_starttime As Long
+    Dim last_speedtime As Long
     Private WithEvents timerSpeed As Windows.Forms.Timer
-    Dim IsAndroidLeonardo As Boolean
+    Dim IsArduinoLeonardo As Boolean
     Dim Version As String
     Dim myDeviceName As String
     Dim Counter4TimeOut As Integer
@@ -42,7 +42,7 @@ Public Class clsFelUsb
         ' Both fields are set again during scanning, so values left from an earlier device must be
         ' cleared first.
         myDeviceName = ""
-        IsAndroidLeonardo = False
+        IsArduinoLeonardo = False
         'scan all available comports for fel usb
         Port = FindComPort()
         If IsDeviceWithSensorKit() Then
@@ -76,17 +76,17 @@ Public Class clsFelUsb
             SerPort.DataBits = 8
             ' This flag is set while listing ports, when a device ID matched the vendor and
             ' product IDs checked there.
-            If IsAndroidLeonardo Then
+            If IsArduinoLeonardo Then
                 SerPort.DtrEnable = True
                 SerPort.RtsEnable = True
             End If
             For counter = 0 To 4
                 GetUSBDevice(SerPort)
                 System.Threading.Thread.Sleep(1000)
-                Dim PortName As String
+                Dim DeviceName As String
                 ' Mono's ReadExisting waits for data when none is buffered, so BytesToRead is asked first.
-                PortName = If(SerPort.BytesToRead > 0, SerPort.ReadExisting(), "")
-                If IsFSArduinoDevice(PortName) Then
+                DeviceName = If(SerPort.BytesToRead > 0, SerPort.ReadExisting(), "")
+                If IsFSArduinoDevice(DeviceName) Then
                     seriellerPort = SerPort
                     If Not IsConnected Then
                         IsConnected = True
@@ -153,7 +153,7 @@ Public Class clsFelUsb
                 ' The device sends a dot. Swapping in the local separator lets CDbl parse it in
                 ' the current culture, so "s12.5" gives 12.5.
                 Speed = CDbl(Text.Substring(1).Replace(".", DecimalSeparator))
-                last_starttime = Date.Now.Ticks
+                last_speedtime = Date.Now.Ticks
             End If
         End If
 
@@ -165,8 +165,8 @@ Public Class clsFelUsb
     End Function
 
     Public Sub GetUSBDevice(comport As SerialPort)
-        Dim slovar = _Encoding.GetBytes("2u")
-        comport.Write(slovar, 0, slovar.Length)
+        Dim byteQuery = _Encoding.GetBytes("2u")
+        comport.Write(byteQuery, 0, byteQuery.Length)
     End Sub
 
     Public Sub SendAbrollumfang()
@@ -209,7 +209,7 @@ Public Class clsFelUsb
                     If Name.Contains("USB") And Name.Contains("(COM") Or (DeviceID.Contains("VID_2341") And DeviceID.Contains("PID_8036")) Then
                         ' A caption like "USB Serial Device (COM3)" yields "COM3".
                         ListComports.Add(Name.Substring(Name.IndexOf("(COM") + 1).Replace(")", ""))
-                        If DeviceID.Contains("VID_2341") And DeviceID.Contains("PID_8036") Then IsAndroidLeonardo = True
+                        If DeviceID.Contains("VID_2341") And DeviceID.Contains("PID_8036") Then IsArduinoLeonardo = True
                     End If
                 End If
             Next
@@ -227,7 +227,7 @@ Public Class clsFelUsb
     ''' </summary>
     Private Sub timerSpeed_Tick(sender As Object, e As EventArgs) Handles timerSpeed.Tick
         ' The speed drops to zero when no speed line came within one second.
-        If Date.Now.Ticks - last_starttime >= TimeSpan.TicksPerSecond Then
+        If Date.Now.Ticks - last_speedtime >= TimeSpan.TicksPerSecond Then
             Speed = 0
         End If
         'Get speed

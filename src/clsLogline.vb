@@ -33,16 +33,16 @@ Public Class clsLogline
         Return Me.IsActiv
     End Function
 
-    Private wp As String
+    Private mySektor As String
     ''' <summary>
     ''' Untyped property; the setter stores CStr(value), so reads return a String.
     ''' </summary>
     Public Property Sektor
         Set(ByVal value)
-            Me.wp = CStr(value)
+            Me.mySektor = CStr(value)
         End Set
         Get
-            Return Me.wp
+            Return Me.mySektor
         End Get
     End Property
 End Class

@@ -8,7 +8,7 @@ Imports System.Globalization
 Public Class frmKeyboard
 
     Private lngValue As Long
-    Private intIntuptyp As Integer
+    Private intInputtyp As Integer
 
     Public Sub New()
 
@@ -23,12 +23,12 @@ Public Class frmKeyboard
     ''' <summary>
     ''' 0 enters a clock time, 6 a duration and shows cbxTimerfromStart.
     ''' </summary>
-    Public Property Intuptyp As Integer
+    Public Property Inputtyp As Integer
         Get
-            Return intIntuptyp
+            Return intInputtyp
         End Get
         Set(value As Integer)
-            intIntuptyp = value
+            intInputtyp = value
             cbxTimerfromStart.Visible = (value = 6)
         End Set
     End Property

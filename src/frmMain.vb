@@ -194,7 +194,7 @@ Public Class frmMain
 
     Private Sub RestoreAppStatus()
         Dim GroupNr As Integer = 0
-        Dim IsSameGroup As String = ""
+        Dim LastNumber As String = ""
 
         ' The table is rebuilt from lstLogMain, which is the only source for the rows after
         ' loading or opening a file.
@@ -202,7 +202,7 @@ Public Class frmMain
         Call ChangeTableHaeder()
         If lstLogMain.Count > 0 Then
             '# Stopmodus ist mit der 1. Eintrag identisch
-            IsSameGroup = lstLogMain(0).Number
+            LastNumber = lstLogMain(0).Number
             If lstLogMain(0).UserId > 0 Then
                 IsStopmodusNormal = False
             Else
@@ -215,13 +215,13 @@ Public Class frmMain
                 ' The colour index switches each time Number differs from the previous entry, so
                 ' runs with the same number share a colour. For example, numbers 1,1,2,2,3 give
                 ' indexes 0,0,1,1,0.
-                If IsSameGroup <> myLog.Number Then
+                If LastNumber <> myLog.Number Then
                     If GroupNr = 0 Then
                         GroupNr = 1
                     Else
                         GroupNr = 0
                     End If
-                    IsSameGroup = myLog.Number
+                    LastNumber = myLog.Number
                 End If
                 myLog.color = lstColor(GroupNr)
                 Call AddLineToTableScrollView(myLog)
@@ -395,9 +395,9 @@ Public Class frmMain
         Dim myLog As clsLogline = CType(scrTable.GetValue(scrTable.GetItemFromView(layItem)), clsLogline)
         ' Rows marked cyan by double-click are deleted together with the clicked row, and only
         ' after one confirmation.
-        Dim IsMutipleDelete As Boolean = (myLog.color = Color.Cyan)
+        Dim IsMultipleDelete As Boolean = (myLog.color = Color.Cyan)
         Dim answer As Integer
-        If IsMutipleDelete = True Then
+        If IsMultipleDelete = True Then
             answer = MsgBox(language.Value("msgSicher"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, language.Value("DeleteAll"))
         Else
             answer = MsgBox(language.Value("msgSicher"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, language.Value("Delete"))
@@ -406,7 +406,7 @@ Public Class frmMain
         If answer = vbYes Then
             scrTable.RemoveAt(scrTable.GetItemFromView(layItem))
             lstLogMain.RemoveAt(layItem.Tag)
-            If IsMutipleDelete = True Then
+            If IsMultipleDelete = True Then
                 ' Rows are removed from the end backwards so that RemoveAt does not shift indexes
                 ' still to be visited. Index i is used for both lstLogMain and scrTable, so the
                 ' two must stay in the same order.
@@ -933,7 +933,7 @@ Public Class frmMain
 
     Sub ChangeStarttime_Clicked(ByRef pnlLine As layItemExtra, AllStarttimes As Boolean)
         Dim Log As clsLogline = scrTable.GetValue(scrTable.GetItemFromView(pnlLine))
-        Keyboard.Intuptyp = 0
+        Keyboard.Inputtyp = 0
         Keyboard.Value = pnlLine.lblStarttime.Text
         If Keyboard.ShowDialog = Windows.Forms.DialogResult.OK Then
             If AllStarttimes Then
@@ -1070,15 +1070,15 @@ Public Class frmMain
     Private Sub Gps_GpsStatus(Satellites As List(Of GPSSatellite)) Handles Gps.GpsStatus, BtGps.GpsStatus
         ' Only satellites used in the fix are counted. The count is kept in SatUsedInFix because
         ' Locationchanged needs 7 or more before it takes an offset.
-        Dim tmpSatInView As Integer = 0
+        Dim tmpSatUsedInFix As Integer = 0
         If manager.GetString("lstClockSynchModus") = "GPS" Then
             For i = 0 To Satellites.Count - 1
                 If Satellites(i).UsedInFix Then
-                    tmpSatInView = tmpSatInView + 1
+                    tmpSatUsedInFix = tmpSatUsedInFix + 1
                 End If
             Next
-            SatUsedInFix = tmpSatInView
-            ShowGpsStatus(tmpSatInView)
+            SatUsedInFix = tmpSatUsedInFix
+            ShowGpsStatus(tmpSatUsedInFix)
         End If
     End Sub
 

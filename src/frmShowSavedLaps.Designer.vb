@@ -24,7 +24,7 @@ Partial Class frmShowSavedLaps
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.ToolBar1 = New clsToolBar()
-        Me.clvStoredEmail = New C4Timekeeper.CustomListView()
+        Me.clvSavedLaps = New C4Timekeeper.CustomListView()
         Me.pnlStatusleiste = New System.Windows.Forms.Panel()
         Me.btnDeletAll = New System.Windows.Forms.Button()
         Me.cxtMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -52,14 +52,14 @@ Partial Class frmShowSavedLaps
         Me.ToolBar1.TitelColor = System.Drawing.Color.White
         Me.ToolBar1.UpIndicator = clsToolBar.IndicatorType.Indicator_Back
         '
-        'clvStoredEmail
+        'clvSavedLaps
         '
-        Me.clvStoredEmail.BackColor = System.Drawing.SystemColors.Control
-        Me.clvStoredEmail.Location = New System.Drawing.Point(0, 60)
-        Me.clvStoredEmail.Name = "clvStoredEmail"
-        Me.clvStoredEmail.Size = New System.Drawing.Size(438, 575)
-        Me.clvStoredEmail.TabIndex = 9
-        Me.clvStoredEmail.VerticalScrollValue = 0
+        Me.clvSavedLaps.BackColor = System.Drawing.SystemColors.Control
+        Me.clvSavedLaps.Location = New System.Drawing.Point(0, 60)
+        Me.clvSavedLaps.Name = "clvSavedLaps"
+        Me.clvSavedLaps.Size = New System.Drawing.Size(438, 575)
+        Me.clvSavedLaps.TabIndex = 9
+        Me.clvSavedLaps.VerticalScrollValue = 0
         '
         'pnlStatusleiste
         '
@@ -114,7 +114,7 @@ Partial Class frmShowSavedLaps
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.ClientSize = New System.Drawing.Size(438, 696)
         Me.Controls.Add(Me.ToolBar1)
-        Me.Controls.Add(Me.clvStoredEmail)
+        Me.Controls.Add(Me.clvSavedLaps)
         Me.Controls.Add(Me.pnlStatusleiste)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -127,7 +127,7 @@ Partial Class frmShowSavedLaps
 
     End Sub
     Friend WithEvents ToolBar1 As clsToolBar
-    Friend WithEvents clvStoredEmail As C4Timekeeper.CustomListView
+    Friend WithEvents clvSavedLaps As C4Timekeeper.CustomListView
     Friend WithEvents pnlStatusleiste As Panel
     Friend WithEvents btnDeletAll As Button
     Friend WithEvents cxtMenu As ContextMenuStrip

@@ -124,7 +124,7 @@ Public Class frmShowSavedLaps
             End Select
         Next
 
-        clvStoredEmail.Clear()
+        clvSavedLaps.Clear()
         If lstFiles.Count > 0 Then
             'sortieren
             lstFiles = lstFiles.OrderBy(Function(s) s.Name).ToList
@@ -138,13 +138,13 @@ Public Class frmShowSavedLaps
                     strFilename = strFilename.Replace(".csv", "")
                     ' The FileInfo is stored as the row's value. All the menu handlers read it
                     ' back through GetValue.
-                    clvStoredEmail.Add(CreateLapListItem(strFilename), 50, lstFiles(i))
+                    clvSavedLaps.Add(CreateLapListItem(strFilename), 50, lstFiles(i))
                 End If
             Next
         Else
             'Kein Datensatz
-            Dim dialog = New ToastMessageShow(language.Value("NoLapSaved"), "")
-            dialog.Show()
+            Dim toast = New ToastMessageShow(language.Value("NoLapSaved"), "")
+            toast.Show()
         End If
 
     End Sub
@@ -156,7 +156,7 @@ Public Class frmShowSavedLaps
         container.lblMenu.ContextMenuStrip = cxtMenu
 
         ' Example: with a list width of 438 and Scale 1, the row width is 413.
-        container.Width = Math.Round(clvStoredEmail.Width - 25 * mAllg.Scale)
+        container.Width = Math.Round(clvSavedLaps.Width - 25 * mAllg.Scale)
         container.BackColor = Color.White
         container.Height = 50
         container.lblFilename.Text = Text
@@ -170,7 +170,7 @@ Public Class frmShowSavedLaps
         'Eine Datei in der Liste
         Dim container As layItemSavedLap = CType(CType(sender, Label).Parent.Parent, layItemSavedLap)
 
-        Dim aryRows() As String = File.ReadAllLines(CType(clvStoredEmail.GetValue(clvStoredEmail.GetItemFromView(container)), FileInfo).FullName)
+        Dim aryRows() As String = File.ReadAllLines(CType(clvSavedLaps.GetValue(clvSavedLaps.GetItemFromView(container)), FileInfo).FullName)
 
         ' A new list for each file: the form that opened the last one keeps it as its table.
         lstLoglineReturn = New List(Of clsLogline)
@@ -293,26 +293,26 @@ Public Class frmShowSavedLaps
     End Function
 
     Private Sub btnDeletAll_Click(sender As Object, e As EventArgs) Handles btnDeletAll.Click
-        If clvStoredEmail.GetSize = 0 Then Exit Sub
+        If clvSavedLaps.GetSize = 0 Then Exit Sub
         If MsgBox(language.Value("DeletAllAsk"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground, language.Value("DeletAll")) = MsgBoxResult.Yes Then
             Dim fi As IO.FileInfo
             ' The loop runs backwards so that RemoveAt does not shift the indices of rows not yet
             ' visited. A row whose file is already gone stays in the list.
-            For i = clvStoredEmail.GetSize - 1 To 0 Step -1
-                fi = CType(clvStoredEmail.GetValue(i), IO.FileInfo)
+            For i = clvSavedLaps.GetSize - 1 To 0 Step -1
+                fi = CType(clvSavedLaps.GetValue(i), IO.FileInfo)
                 If IO.File.Exists(fi.FullName) Then
                     IO.File.Delete(fi.FullName)
-                    clvStoredEmail.RemoveAt(i)
+                    clvSavedLaps.RemoveAt(i)
                 End If
             Next
         End If
     End Sub
 
     Private Sub lblMenu_MouseDown(sender As Object, e As MouseEventArgs)
-        Dim tmp As Label = CType(sender, Label)
+        Dim lbl As Label = CType(sender, Label)
         ' The row container sits two parents above the label. It is kept in the menu's Tag so that
         ' cxtMenu_ItemClicked knows which row the menu was opened on.
-        tmp.ContextMenuStrip.Tag = tmp.Parent.Parent
+        lbl.ContextMenuStrip.Tag = lbl.Parent.Parent
         cxtMenu.Show(CType(sender, Control), e.Location)
     End Sub
     Private Sub cxtMenu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles cxtMenu.ItemClicked
@@ -329,8 +329,8 @@ Public Class frmShowSavedLaps
         CallByName(Me, strMethode & "_Clicked", CallType.Method, container)
     End Sub
     Public Sub mnuEdit_Clicked(ByRef pnl As layItemSavedLap)
-        Dim int As Integer = clvStoredEmail.GetItemFromView(pnl)
-        Dim fi As FileInfo = CType(clvStoredEmail.GetValue(int), FileInfo)
+        Dim index As Integer = clvSavedLaps.GetItemFromView(pnl)
+        Dim fi As FileInfo = CType(clvSavedLaps.GetValue(index), FileInfo)
 
         Dim f As New frmracedetails
         f.File = fi
@@ -339,14 +339,14 @@ Public Class frmShowSavedLaps
                 ' The details dialog may hand back a different FileInfo, so both the stored value
                 ' and the shown name are replaced.
                 fi = f.File
-                clvStoredEmail.Setvalue(int, f.File)
+                clvSavedLaps.Setvalue(index, f.File)
                 pnl.lblFilename.Text = fi.Name.Replace(".csv", "")
             Case Else
         End Select
     End Sub
 
     Public Sub mnuSend_Clicked(ByRef pnl As layItemSavedLap)
-        Dim fi As FileInfo = CType(clvStoredEmail.GetValue(clvStoredEmail.GetItemFromView(pnl)), FileInfo)
+        Dim fi As FileInfo = CType(clvSavedLaps.GetValue(clvSavedLaps.GetItemFromView(pnl)), FileInfo)
         Dim data = getRaceProperty(fi)
         ' Mode 0 start lists may be sent without race and user details. The other modes need both.
         If OpenMode <> 0 And (data.txtRace = "" Or data.txtUser = "") Then
@@ -367,18 +367,18 @@ Public Class frmShowSavedLaps
     End Sub
 
     Public Sub mnuDelete_Clicked(ByRef pnl As layItemSavedLap)
-        Dim int As Integer = clvStoredEmail.GetItemFromView(pnl)
-        Dim fi As FileInfo = CType(clvStoredEmail.GetValue(clvStoredEmail.GetItemFromView(pnl)), FileInfo)
+        Dim index As Integer = clvSavedLaps.GetItemFromView(pnl)
+        Dim fi As FileInfo = CType(clvSavedLaps.GetValue(clvSavedLaps.GetItemFromView(pnl)), FileInfo)
 
         If MsgBox(language.Value("Filewilldeleted"), vbQuestion + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.YesNo _
                   , language.Value("msgSicher")) = MsgBoxResult.Yes Then
             ' The row is removed before the file is deleted.
-            clvStoredEmail.RemoveAt(int)
+            clvSavedLaps.RemoveAt(index)
             File.Delete(fi.FullName)
         End If
     End Sub
     Public Sub mnuOpenWhitExcel_Clicked(ByRef pnl As layItemSavedLap)
-        Dim fi As FileInfo = CType(clvStoredEmail.GetValue(clvStoredEmail.GetItemFromView(pnl)), FileInfo)
+        Dim fi As FileInfo = CType(clvSavedLaps.GetValue(clvSavedLaps.GetItemFromView(pnl)), FileInfo)
 
         '1. Überprüfen, ob Excel installiert ist...
         If ExcelExists() = False Then

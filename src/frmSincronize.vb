@@ -4,8 +4,8 @@ Imports System.Drawing.Drawing2D
 Public Class frmSincronize
   Dim lngTimer As Long
   Dim offspan As TimeSpan
-  Dim s1 As Integer
-  Dim beepCounter As Integer
+  Dim intSecond As Integer
+  Dim lastBeepSecond As Integer
   Dim strSyncOffset As String
 
   Private Sub frmSincronize_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
@@ -49,9 +49,9 @@ Public Class frmSincronize
 
     If tbtnSound.Checked Then
       ' Second of the minute; a beep sounds only when it changes, not on every 10 ms tick.
-      s1 = Fix(myTime / 1000) Mod 60
-      If Not beepCounter = s1 Then
-        beepCounter = s1
+      intSecond = Fix(myTime / 1000) Mod 60
+      If Not lastBeepSecond = intSecond Then
+        lastBeepSecond = intSecond
         Start_beep200()
       End If
     End If

@@ -84,8 +84,8 @@ Public Class frmStartTable
             ' count as saved.
             IsFileChanged = IsStartTableFromBackup
             If IsStartTableFromBackup Then
-                Dim x As New ToastMessageShow(language.Value("LastStatusRestored"), "")
-                x.Show()
+                Dim Toast As New ToastMessageShow(language.Value("LastStatusRestored"), "")
+                Toast.Show()
             End If
         End If
     End Sub
@@ -125,9 +125,9 @@ Public Class frmStartTable
         Dim layitem As layItemNormal = CType(CType(sender, Label).Parent, layItemNormal)
         ' A cyan entry is marked through a double click. Deleting a marked entry also deletes
         ' every other marked entry.
-        Dim DeleteAll As Boolean = CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).color = Color.Cyan
+        Dim IsMultipleDelete As Boolean = CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).color = Color.Cyan
         Dim ans As Integer
-        If DeleteAll Then
+        If IsMultipleDelete Then
             ans = MsgBox(language.Value("msgSicher"), vbQuestion + vbYesNo, language.Value("DeleteAll"))
         Else
             ans = MsgBox(language.Value("msgSicher"), vbQuestion + vbYesNo, language.Value("Delete"))
@@ -136,7 +136,7 @@ Public Class frmStartTable
         If ans = vbYes Then
             scrTable.RemoveAt(scrTable.GetItemFromView(layitem))
             lstLogStartTable.RemoveAt(layitem.Tag)
-            If DeleteAll = True Then
+            If IsMultipleDelete = True Then
                 ' This runs backwards so that removing entries does not shift indexes that are
                 ' still to be checked. The list and scrTable must stay index-aligned, because the
                 ' same i is used for both.
@@ -189,29 +189,29 @@ Public Class frmStartTable
     Private Sub btnStop_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnStop.Click
         Dim Logline As New clsLogline
         Dim StarttimeTick As Long
-        Dim AddSeconds As Long = 60 * 1000 '60 Sekunden
+        Dim StartInterval As Long = 60 * 1000 '60 Sekunden
         If rbtn30.Checked Then
-            AddSeconds /= 2
+            StartInterval /= 2
         End If
 
         If lstLogStartTable.Count = 0 Then
             ' The first start time is the current time cut down to the whole interval, in
-            ' milliseconds, plus one interval. AddSeconds * TicksPerMillisecond ticks make one
+            ' milliseconds, plus one interval. StartInterval * TicksPerMillisecond ticks make one
             ' interval. At 10:15:42 this gives 10:16:00 with 60 s or with 30 s.
-            StarttimeTick = Date.Now.Ticks \ (AddSeconds * TimeSpan.TicksPerMillisecond)
-            StarttimeTick = StarttimeTick * AddSeconds + AddSeconds
+            StarttimeTick = Date.Now.Ticks \ (StartInterval * TimeSpan.TicksPerMillisecond)
+            StarttimeTick = StarttimeTick * StartInterval + StartInterval
         Else
             ' Every later starter follows the last entry's start time, not the clock. Editing the
             ' last start time therefore moves all starters added after it.
-            StarttimeTick = lstLogStartTable(lstLogStartTable.Count - 1).StartTime + AddSeconds
+            StarttimeTick = lstLogStartTable(lstLogStartTable.Count - 1).StartTime + StartInterval
         End If
 
 
         ' The start time is computed before this check, but nothing is added when it fails.
         ' Without a valid license the list stops at five entries.
         If Not frmMain.InApp.IsLicensevalid AndAlso lstLogStartTable.Count >= 5 Then
-            Dim x As New ToastMessageShow(language.Value("LiteVersion"), "")
-            x.Show()
+            Dim Toast As New ToastMessageShow(language.Value("LiteVersion"), "")
+            Toast.Show()
             Exit Sub
         End If
 
@@ -305,7 +305,7 @@ Public Class frmStartTable
         Dim layitem As layItemNormal = CType(lbl.Parent, layItemNormal)
         Dim Logline As clsLogline = CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline)
 
-        Keyboard.Intuptyp = 0
+        Keyboard.Inputtyp = 0
         Keyboard.Value = lbl.Text
         Dim result As DialogResult = Keyboard.ShowDialog
         If result = DialogResult.OK Then

@@ -33,17 +33,16 @@ Public Class frmStartTableExtra
         ' Removes the designer items, whose names lead to no handler.
         cxtMenu.Items.Clear()
 
-        ' The Name decides which handler runs, not the variable name. These locals do not match
-        ' their menu text.
-        Dim ToolStripEdit As New ToolStripMenuItem With {
+        ' The Name decides which handler runs, not the variable name.
+        Dim mnuDeleteItem As New ToolStripMenuItem With {
                     .Text = language.Value("strDeleteItem"),
                     .Name = "mnuDeleteItem"
                 }
-        Dim ToolStripSend As New ToolStripMenuItem With {
+        Dim mnuDuplicateUser As New ToolStripMenuItem With {
                                     .Text = language.Value("strDuplicateUser"),
                                     .Name = "mnuDuplicateUser"
                         }
-        Dim ToolStripDelete As New ToolStripMenuItem With {
+        Dim mnuRenameUser As New ToolStripMenuItem With {
                             .Text = language.Value("strRenameUser"),
                             .Name = "mnuRenameUser"
                 }
@@ -52,9 +51,9 @@ Public Class frmStartTableExtra
                     .Name = "mnuDeleteUser"
                 }
 
-        cxtMenu.Items.Add(ToolStripEdit)
-        cxtMenu.Items.Add(ToolStripSend)
-        cxtMenu.Items.Add(ToolStripDelete)
+        cxtMenu.Items.Add(mnuDeleteItem)
+        cxtMenu.Items.Add(mnuDuplicateUser)
+        cxtMenu.Items.Add(mnuRenameUser)
         cxtMenu.Items.Add(mnuDeleteUser)
 
         Keyboard = New frmKeyboard
@@ -117,7 +116,7 @@ Public Class frmStartTableExtra
         If lstLogStartTableExtra.Count > 0 Then
 
             Dim intToggleColor As Integer = 0
-            Dim LastUserId As String = lstLogStartTableExtra.Item(0).Number
+            Dim LastNumber As String = lstLogStartTableExtra.Item(0).Number
 
             For i As Integer = 0 To lstLogStartTableExtra.Count - 1
 
@@ -126,13 +125,13 @@ Public Class frmStartTableExtra
                 Logline.StartTime = Logline.StartTime
 
                 ' Colours alternate on Number here, not on UserId as in ColorAll.
-                If LastUserId <> Logline.Number Then
+                If LastNumber <> Logline.Number Then
                     If intToggleColor = 0 Then
                         intToggleColor = 1
                     Else
                         intToggleColor = 0
                     End If
-                    LastUserId = Logline.Number
+                    LastNumber = Logline.Number
                 End If
 
                 Logline.color = lstColor.Item(intToggleColor)
@@ -180,14 +179,13 @@ Public Class frmStartTableExtra
 
     Private Sub lblEdit_Click(sender As Object, e As EventArgs)
 
-        Dim style As layItemStartExtra = CType(CType(sender, Label).Parent.Parent, layItemStartExtra)
+        Dim layitem As layItemStartExtra = CType(CType(sender, Label).Parent.Parent, layItemStartExtra)
 
-        Dim UsernameGerman As String = language.Value("UserNumber")
-        Dim sNrNeu As String = InputBox(UsernameGerman, language.Value("EditChange"), style.lblNumber.Text)
+        Dim sNrNeu As String = InputBox(language.Value("UserNumber"), language.Value("EditChange"), layitem.lblNumber.Text)
         ' Blank input, including Cancel, keeps the number. The labels and the Number of every row of
         ' this user change together, so the backup and the saved file keep the new number.
         If sNrNeu.Trim.Length <> 0 Then
-            Dim UserId As Integer = CType(scrTable.GetValue(scrTable.GetItemFromView(style)), clsLogline).UserId
+            Dim UserId As Integer = CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).UserId
             For i As Integer = 0 To scrTable.GetSize - 1
                 If CType(scrTable.GetValue(i), clsLogline).UserId = UserId Then
                     CType(scrTable.items(i), layItemStartExtra).lblNumber.Text = sNrNeu.Trim
@@ -201,13 +199,13 @@ Public Class frmStartTableExtra
 
     Private Sub lblDelete_Click(sender As Object, e As EventArgs)
 
-        Dim style As layItemNormal = CType(CType(sender, Label).Parent, layItemNormal)
+        Dim layitem As layItemNormal = CType(CType(sender, Label).Parent, layItemNormal)
 
         Dim mstyle As MsgBoxStyle
         Dim title As String
-        Dim DeleteAll As Boolean = (CType(scrTable.GetValue(scrTable.GetItemFromView(style)), clsLogline).color = Color.Cyan)
+        Dim IsMultipleDelete As Boolean = (CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline).color = Color.Cyan)
 
-        If DeleteAll Then
+        If IsMultipleDelete Then
             mstyle = MsgBoxStyle.Question + MsgBoxStyle.YesNo
             title = language.Value("DeleteAll")
         Else
@@ -219,11 +217,11 @@ Public Class frmStartTableExtra
 
         If Ret = vbYes Then
 
-            scrTable.RemoveAt(scrTable.GetItemFromView(style))
-            lstLogStartTableExtra.RemoveAt(style.Tag)
+            scrTable.RemoveAt(scrTable.GetItemFromView(layitem))
+            lstLogStartTableExtra.RemoveAt(layitem.Tag)
 
 
-            If DeleteAll Then
+            If IsMultipleDelete Then
 
                 For i As Integer = scrTable.GetSize - 1 To 0 Step -1
 
@@ -395,25 +393,25 @@ Public Class frmStartTableExtra
 
     Private Sub AddLineToTableScrollView(Logline As clsLogline)
 
-        Dim style As New layItemStartExtra
-        AddHandler style.lblEdit.Click, AddressOf lblEdit_Click
-        AddHandler style.btnStartTime.Click, AddressOf btnStartTime_Click
-        AddHandler style.btnTargetTime.Click, AddressOf btnStartTime_Click
-        AddHandler style.lblMenu.MouseDown, AddressOf lblMenu_MouseDown
+        Dim layitem As New layItemStartExtra
+        AddHandler layitem.lblEdit.Click, AddressOf lblEdit_Click
+        AddHandler layitem.btnStartTime.Click, AddressOf btnStartTime_Click
+        AddHandler layitem.btnTargetTime.Click, AddressOf btnStartTime_Click
+        AddHandler layitem.lblMenu.MouseDown, AddressOf lblMenu_MouseDown
 
-        style.color = Logline.color
-        style.Tag = Logline
+        layitem.color = Logline.color
+        layitem.Tag = Logline
 
-        style.lblMenu.ContextMenuStrip = cxtMenu
+        layitem.lblMenu.ContextMenuStrip = cxtMenu
 
-        style.Width = scrTable.Width - 25 * mAllg.Scale
-        style.Height = 50
+        layitem.Width = scrTable.Width - 25 * mAllg.Scale
+        layitem.Height = 50
 
-        style.lblNumber.Text = Logline.Number
-        style.btnStartTime.Text = getConvertTickTo_HHmmss(Logline.StartTime)
-        style.btnTargetTime.Text = getConvertTickTo_HHmmss(Logline.TargetTime)
+        layitem.lblNumber.Text = Logline.Number
+        layitem.btnStartTime.Text = getConvertTickTo_HHmmss(Logline.StartTime)
+        layitem.btnTargetTime.Text = getConvertTickTo_HHmmss(Logline.TargetTime)
 
-        scrTable.Add(style, style.Height, Logline)
+        scrTable.Add(layitem, layitem.Height, Logline)
 
     End Sub
 
@@ -521,16 +519,16 @@ Public Class frmStartTableExtra
 
     Private Sub btnStartTime_Click(sender As Object, e As EventArgs)
 
-        Dim Label As Label = CType(sender, Label)
-        Dim layItemStartExtra As layItemStartExtra = CType(Label.Parent.Parent, layItemStartExtra)
+        Dim lbl As Label = CType(sender, Label)
+        Dim layitem As layItemStartExtra = CType(lbl.Parent.Parent, layItemStartExtra)
 
-        Dim Logline As clsLogline = CType(scrTable.GetValue(scrTable.GetItemFromView(layItemStartExtra)), clsLogline)
+        Dim Logline As clsLogline = CType(scrTable.GetValue(scrTable.GetItemFromView(layitem)), clsLogline)
 
         Dim STYPE As Integer
 
         ' The row labels' Tags pick the input type. Any other tag leaves STYPE at 0 and edits the
         ' start time.
-        Select Case Label.Tag
+        Select Case lbl.Tag
             Case "btnStartTime"
                 STYPE = 0
             Case "btnTargetTime"
@@ -538,44 +536,44 @@ Public Class frmStartTableExtra
                 Keyboard.TimerfromStart = language.Value("TimeFromStartTime")
         End Select
 
-        Keyboard.Intuptyp = STYPE
-        Keyboard.Value = Label.Text
+        Keyboard.Inputtyp = STYPE
+        Keyboard.Value = lbl.Text
 
         If Keyboard.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim LastStartTime As Long
+            Dim EnteredTime As Long
 
             Select Case STYPE
 
                 Case 0
 
                     ' A new start time here does not recompute IdealTime or later rows.
-                    LastStartTime = Keyboard.Value
+                    EnteredTime = Keyboard.Value
 
                     Logline.StartTime = Keyboard.Value
-                    Label.Text = getConvertTickTo_HHmmss(LastStartTime)
+                    lbl.Text = getConvertTickTo_HHmmss(EnteredTime)
 
                 Case 6
 
-                    LastStartTime = Keyboard.Value
+                    EnteredTime = Keyboard.Value
 
                     ' With the box checked, the entry is the time since the start, and the target
                     ' times of this user's earlier rows are subtracted. Example: 00:05:00 entered
                     ' after legs of 00:02:00 and 00:01:30 stores 00:01:30.
                     If Keyboard.cbxTimerfromStart.Checked Then
-                        LastStartTime = LastStartTime - getTotalTargetTime(Logline.UserId, scrTable.GetItemFromView(layItemStartExtra))
+                        EnteredTime = EnteredTime - getTotalTargetTime(Logline.UserId, scrTable.GetItemFromView(layitem))
                         ' A result of zero or less is refused, and the row stays unchanged.
-                        If LastStartTime <= 0 Then
+                        If EnteredTime <= 0 Then
                             Dim Toast As New ToastMessageShow(language.Value("InputErrors"), "")
                             Toast.Show()
                             Exit Sub
                         End If
                     End If
 
-                    Logline.TargetTime = LastStartTime
-                    Logline.IdealTime = Logline.StartTime + LastStartTime
+                    Logline.TargetTime = EnteredTime
+                    Logline.IdealTime = Logline.StartTime + EnteredTime
 
-                    Label.Text = getConvertTickTo_HHmmss(LastStartTime)
+                    lbl.Text = getConvertTickTo_HHmmss(EnteredTime)
 
             End Select
             CreateUpdateBackup()
@@ -620,7 +618,7 @@ Public Class frmStartTableExtra
 
     Private Sub cxtMenu_ItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles cxtMenu.ItemClicked
 
-        Dim layItemStartExtra As layItemStartExtra = CType(TryCast(sender, System.Windows.Forms.ContextMenuStrip).Tag, layItemStartExtra)
+        Dim layitem As layItemStartExtra = CType(TryCast(sender, System.Windows.Forms.ContextMenuStrip).Tag, layItemStartExtra)
 
         Dim Cmd As String = e.ClickedItem.Name
 
@@ -628,7 +626,7 @@ Public Class frmStartTableExtra
 
         ' The clicked item's Name picks the method, so "mnuDeleteUser" calls mnuDeleteUser_Clicked
         ' with the row panel. Every target must stay public and take one layItemStartExtra.
-        CallByName(Me, Cmd & "_Clicked", CallType.Method, layItemStartExtra)
+        CallByName(Me, Cmd & "_Clicked", CallType.Method, layitem)
 
     End Sub
 

@@ -9,7 +9,7 @@ Public Class layCheckBox
         Height = lblTitel.Height + lblSummary.Height + lblValue.Height
 
     End Sub
-    Private Sub layCustomItem_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
+    Private Sub layCheckBox_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
         cbx.Top = (Me.Height - cbx.Height) / 2
     End Sub
     Public Function getHeight() As Integer

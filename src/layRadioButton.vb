@@ -18,7 +18,7 @@ Public Class layRadioButton
     End Sub
 
     'Icon zentrieren
-    Private Sub layCustomItem_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub layRadioButton_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
         img.Top = (Me.Height - img.Height) / 2
 

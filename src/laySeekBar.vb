@@ -18,7 +18,7 @@ Public Class laySeekBar
 
 
     'Icon zentrieren
-    Private Sub layCustomItem_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub laySeekBar_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
         img.Top = (Me.Height - img.Height) / 2
 

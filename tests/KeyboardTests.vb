@@ -22,7 +22,7 @@ Public Class KeyboardTests
 
     <Fact>
     Public Sub DigitKeysPushInFromTheRightAndOkGivesMillisecondsSinceMidnight()
-        Dim Keyboard As New frmKeyboard With {.Intuptyp = 0, .Value = "09:00:00"}
+        Dim Keyboard As New frmKeyboard With {.Inputtyp = 0, .Value = "09:00:00"}
         Dim Result = ShowWith(Keyboard, Sub()
                                             For Each Key As Button In {Keyboard.btn1, Keyboard.btn0, Keyboard.btn1, Keyboard.btn5, Keyboard.btn3, Keyboard.btn3, Keyboard.btnBack, Keyboard.btn0}
                                                 Key.PerformClick()
@@ -37,7 +37,7 @@ Public Class KeyboardTests
 
     <Fact>
     Public Sub DurationShowsTimeFromStartAndTakesTheSameScale()
-        Dim Keyboard As New frmKeyboard With {.Intuptyp = 6, .TimerfromStart = "Time from start", .Value = "00:05:00"}
+        Dim Keyboard As New frmKeyboard With {.Inputtyp = 6, .TimerfromStart = "Time from start", .Value = "00:05:00"}
         Dim Shown As Boolean
         Dim Result = ShowWith(Keyboard, Sub()
                                             Shown = Keyboard.cbxTimerfromStart.Visible
@@ -46,14 +46,14 @@ Public Class KeyboardTests
         Assert.True(Shown)
         Assert.Equal(DialogResult.OK, Result)
         Assert.Equal(300000L, Keyboard.Value)
-        Keyboard.Intuptyp = 0
+        Keyboard.Inputtyp = 0
         Assert.False(Keyboard.cbxTimerfromStart.Visible)
     End Sub
 
     <Theory>
     <InlineData("24:00:00")>
     Public Sub TextThatIsNoTimeIsRefusedAndTheDialogStaysOpen(Text As String)
-        Dim Keyboard As New frmKeyboard With {.Intuptyp = 0, .Value = Text}
+        Dim Keyboard As New frmKeyboard With {.Inputtyp = 0, .Value = Text}
         Dim StillOpen As Boolean
         Dim Result = ShowWith(Keyboard, Sub()
                                             Keyboard.btnOK.PerformClick()

@@ -120,7 +120,7 @@ Public Class MainTableTests
     ''' Opens, in the next list of saved files, the file whose name ends in Ending.
     ''' </summary>
     Private Shared Sub AnswerOpen(Ending As String)
-        WhenShown.Answer(Of frmShowSavedLaps)(Sub(f) Raise(f.clvStoredEmail.items.OfType(Of layItemSavedLap).Last(Function(r) r.lblFilename.Text.EndsWith(Ending)).lblOpen, "OnClick", EventArgs.Empty))
+        WhenShown.Answer(Of frmShowSavedLaps)(Sub(f) Raise(f.clvSavedLaps.items.OfType(Of layItemSavedLap).Last(Function(r) r.lblFilename.Text.EndsWith(Ending)).lblOpen, "OnClick", EventArgs.Empty))
     End Sub
 
     ''' <summary>

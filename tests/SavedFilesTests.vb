@@ -75,7 +75,7 @@ Public Class SavedFilesTests
                                Dim frm = Application.OpenForms.OfType(Of frmShowSavedLaps).FirstOrDefault(Function(f) f.Visible)
                                If frm Is Nothing Then Return
                                t.Stop()
-                               Raise(frm.clvStoredEmail.items.OfType(Of layItemSavedLap).First(Function(r) r.lblFilename.Text = Name).lblOpen, "OnClick", EventArgs.Empty)
+                               Raise(frm.clvSavedLaps.items.OfType(Of layItemSavedLap).First(Function(r) r.lblFilename.Text = Name).lblOpen, "OnClick", EventArgs.Empty)
                            End Sub
         t.Start()
         If Menu Is Nothing Then Press(Main.btnOpen) Else CallByName(Main, Menu, CallType.Method)
@@ -95,7 +95,7 @@ Public Class SavedFilesTests
     Private Function ShowList(Name As String, ByRef Row As layItemSavedLap) As frmShowSavedLaps
         Dim frm As New frmShowSavedLaps With {.OpenMode = 1}
         frm.Show()
-        Row = frm.clvStoredEmail.items.OfType(Of layItemSavedLap).First(Function(r) r.lblFilename.Text = Name)
+        Row = frm.clvSavedLaps.items.OfType(Of layItemSavedLap).First(Function(r) r.lblFilename.Text = Name)
         Return frm
     End Function
 
