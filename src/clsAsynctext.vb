@@ -6,7 +6,6 @@ Public Class clsAsynctext
     End Sub
 
     Public Sub BlueData(Buffer() As Byte)
-        Dim intLaenge As Integer = sb.Length
         sb.Append(System.Text.Encoding.ASCII.GetString(Buffer, 0, Buffer.Length))
         Dim strText As String = sb.ToString()
         Dim intStart As Integer = strText.IndexOf("$")

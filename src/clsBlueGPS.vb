@@ -97,7 +97,6 @@ Public Class clsBlueGps
             StartListener()
 
         Catch ex As Exception
-            Dim TestString As String = "Bluetooth init failed: " + ex.ToString()
             IsEnabled = False
             IsInterfaceAvailable = False
         End Try
@@ -111,9 +110,7 @@ Public Class clsBlueGps
             Return Nothing
         End If
 
-        Dim addr As BluetoothAddress
-        addr = obd.SelectedDevice.DeviceAddress
-        Return addr
+        Return obd.SelectedDevice.DeviceAddress
     End Function
 
     Private Sub BluetoothConnect(addr As BluetoothAddress)
@@ -149,9 +146,7 @@ Public Class clsBlueGps
             ' Bluetooth connection failed: <message>", and an unlisted code gives " (code) --
             ' ...".
             extraText = extraText + " (" + ex.ErrorCode.ToString + ") -- "
-            Dim txt1 = "Bluetooth connection failed: " + MakeExceptionMessage(ex)
-            txt1 = extraText + txt1
-            MessageBox.Show(txt1)
+            MessageBox.Show(extraText + "Bluetooth connection failed: " + MakeExceptionMessage(ex))
 
         Catch ex As Exception
             MessageBox.Show("Bluetooth connection failed: " + MakeExceptionMessage(ex))

@@ -76,7 +76,6 @@ Public Class frmStartTable
         If lstLogStartTable.Count > 0 Then
             For i As Integer = 0 To lstLogStartTable.Count - 1
                 Dim Logline As clsLogline = lstLogStartTable(i)
-                Logline.StartTime = Logline.StartTime
                 AddLineToTableScrollView(Logline)
             Next
             scrTable.ScrollToItem(scrTable.GetSize)
@@ -269,7 +268,6 @@ Public Class frmStartTable
         ' The name is exact to the second, so two saves within one second write to the same file.
         Dim strFileName As String = Date.Now.ToString("yyyyMMdd_HHmmss") & "_" & "Start"
         Dim Logline As clsLogline
-        Dim Info As String
 
         ' The header lines end in a comma so that they form two columns, like the data rows.
         csvLines.Add("=================================, ")
@@ -285,8 +283,7 @@ Public Class frmStartTable
 
         For i As Integer = 0 To lstLogStartTable.Count - 1
             Logline = lstLogStartTable(i)
-            Info = Logline.Number & "," & getConvertTickTo_HHmmss(Logline.StartTime)
-            csvLines.Add(Info)
+            csvLines.Add(Logline.Number & "," & getConvertTickTo_HHmmss(Logline.StartTime))
 
         Next
 

@@ -122,8 +122,6 @@ Public Class frmStartTableExtra
 
                 Dim Logline As clsLogline = lstLogStartTableExtra.Item(i)
 
-                Logline.StartTime = Logline.StartTime
-
                 ' Colours alternate on Number here, not on UserId as in ColorAll.
                 If LastNumber <> Logline.Number Then
                     If intToggleColor = 0 Then

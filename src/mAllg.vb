@@ -102,10 +102,7 @@ Module mAllg
     ''' B4xDatetimeNow.
     ''' </summary>
     Public Function GetTicksToDay() As Long
-        Dim sDatum, sTime As String
         Dim D1 As Date
-
-        sDatum = Date.Now.ToString("yyyy.MM.dd")
 
         D1 = Date.Now
         D1 = New Date(D1.Year, D1.Month, D1.Day)
@@ -363,10 +360,8 @@ Module mAllg
         SetDisplayAutoRotationPreferences(ORIENTATION_PREFERENCE.ORIENTATION_PREFERENCE_LANDSCAPE Or ORIENTATION_PREFERENCE.ORIENTATION_PREFERENCE_LANDSCAPE_FLIPPED)
     End Sub
     Public Sub TextResizer(lbl As Windows.Forms.Control, text As String, Optional scale As Double = 1)
-        Dim s = text
-
         ' With empty text, the font is left unchanged.
-        If s.Length > 0 Then
+        If text.Length > 0 Then
             ' Buttons reserve 10 pixels of height and other controls 20. The limits go into module
             ' fields that SetTextSize reads, so the two must run in this order.
             If TypeOf lbl Is clsButton Or TypeOf lbl Is Windows.Forms.Button Then
@@ -376,7 +371,7 @@ Module mAllg
                 Width = lbl.DisplayRectangle.Width * scale
                 Height = lbl.DisplayRectangle.Height - 20
             End If
-            SetTextSize(lbl, s)
+            SetTextSize(lbl, text)
         End If
     End Sub
 

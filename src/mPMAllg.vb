@@ -27,8 +27,7 @@ Module mPMAllg
         Dim lstTemp As New List(Of String)
 
         For i As Integer = 0 To lst.Count - 1
-            Dim str As String = lst(i).Replace(vbLf, "")
-            lstTemp.Add(str)
+            lstTemp.Add(lst(i).Replace(vbLf, ""))
         Next
 
         Return lstTemp
