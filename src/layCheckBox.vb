@@ -34,10 +34,10 @@ Public Class layCheckBox
         Dim ZeilenHöhe As Integer = intValue * lblTitel.Height / intTitel 'Zeilenhöhe
         'Umfang
         Using gr As Graphics = Label1.CreateGraphics()
-            Dim strängeGröße As SizeF
-            strängeGröße = gr.MeasureString(Text, Label1.Font, Width)
+            Dim TextGröße As SizeF
+            TextGröße = gr.MeasureString(Text, Label1.Font, Width)
             ' Lines of ZeilenHöhe needed to hold the text; a partly filled last line counts.
-            Dim x As Integer = Math.Ceiling(strängeGröße.Height / ZeilenHöhe)
+            Dim x As Integer = Math.Ceiling(TextGröße.Height / ZeilenHöhe)
             If x >= 1 Then LebelHeight = ZeilenHöhe * x
         End Using
 

@@ -448,26 +448,26 @@ Module mAllg
     End Function
 
     Public Function ConvertCsvToText(FileName As String) As String
-        Dim t As String()
-        Dim z As String()
-        Dim zz As New StringBuilder
+        Dim aryLines As String()
+        Dim aryCols As String()
+        Dim sb As New StringBuilder
 
-        t = IO.File.ReadAllLines(FileName)
+        aryLines = IO.File.ReadAllLines(FileName)
 
-        For x As Integer = 0 To t.Length - 1
+        For x As Integer = 0 To aryLines.Length - 1
             ' Every comma splits, quoted or not. Fields are joined by two spaces and each line
             ' ends in CRLF, so "a,b,c" becomes "a  b  c" plus CRLF. An empty line yields just
             ' CRLF.
-            z = Split(t(x), ",")
-            For y As Integer = 0 To z.Length - 1
-                If y < z.Length - 1 Then
-                    zz.Append(z(y) & Space(2))
+            aryCols = Split(aryLines(x), ",")
+            For y As Integer = 0 To aryCols.Length - 1
+                If y < aryCols.Length - 1 Then
+                    sb.Append(aryCols(y) & Space(2))
                 Else
-                    zz.Append(z(y) & vbCrLf)
+                    sb.Append(aryCols(y) & vbCrLf)
                 End If
             Next
         Next
 
-        Return zz.ToString
+        Return sb.ToString
     End Function
 End Module

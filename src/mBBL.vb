@@ -40,10 +40,10 @@ Module mBBL
         rp.FileList = IO.File.ReadAllLines(Filename.FullName)
 
         Dim user() As String = Split(rp.FileList(1), ",")
-        Dim t() As String = Split(rp.FileList(2), ",")
+        Dim race() As String = Split(rp.FileList(2), ",")
 
-        rp.lblRace = t(0).Substring(0, t(0).IndexOf(":") + 1)
-        rp.txtRace = t(0).Substring(t(0).IndexOf(":") + 1).Trim
+        rp.lblRace = race(0).Substring(0, race(0).IndexOf(":") + 1)
+        rp.txtRace = race(0).Substring(race(0).IndexOf(":") + 1).Trim
 
         rp.lblUser = user(0).Substring(0, user(0).IndexOf(":") + 1)
         rp.txtUser = user(0).Substring(user(0).IndexOf(":") + 1).Trim
